@@ -1,0 +1,188 @@
+' Stand-in for sg_Controls.sg_ComboTwoCol, the maker's code/name picker: a caption, a drop-down list
+' of the Code column of aaDataSource (each item shown as "Code - Name") and a read-only box with the
+' selected Name. aaItemSelected: the user picked an item; aaItemChanged: the selection changed at all.
+Namespace sg_Controls
+    Public Class sg_ComboTwoCol
+        Inherits UserControl
+
+        Public Event aaItemSelected(ByVal sender As Object, ByVal e As EventArgs)
+        Public Event aaItemChanged(ByVal sender As Object, ByVal e As EventArgs)
+
+        Private ReadOnly lbl As New Label With {.Dock = DockStyle.Left, .Width = 100, .TextAlign = ContentAlignment.MiddleLeft}
+        Private WithEvents cbo As New ComboBox With {.Dock = DockStyle.Left, .Width = 100, .DropDownStyle = ComboBoxStyle.DropDownList}
+        Private ReadOnly txtName As New TextBox With {.Dock = DockStyle.Fill, .ReadOnly = True, .TabStop = False}
+        Private dt As DataTable
+        Private mLoading As Boolean
+
+        Public Property aaAcceptNextControl As Boolean = True
+        Public Property aaBorderLine As Boolean
+        Public Property aaField3 As String = ""
+        Public Property aaField4 As String = ""
+        Public Property aaField5 As String = ""
+        Public Property aaListColWidth As String = ""
+        Public Property aaVisibleAddNew As Boolean
+
+        Public Sub New()
+            Controls.Add(txtName)
+            Controls.Add(cbo)
+            Controls.Add(lbl)
+            Size = New Size(300, 24)
+        End Sub
+
+        Private Class Item
+            Public ReadOnly Code As String, Name As String
+            Public Sub New(ByVal dr As DataRow)
+                Code = If(IsDBNull(dr("Code")), "", dr("Code").ToString())
+                Name = If(IsDBNull(dr("Name")), "", dr("Name").ToString())
+            End Sub
+            Public Overrides Function ToString() As String
+                Return Code & " - " & Name
+            End Function
+        End Class
+
+        ''' <summary>A DataTable with Code and Name columns; the selected code is kept if it is still there.</summary>
+        Public Property aaDataSource As DataTable
+            Get
+                Return dt
+            End Get
+            Set(ByVal value As DataTable)
+                Dim oldCode As String = aaValueCode
+                mLoading = True
+                dt = value
+                cbo.Items.Clear()
+                If dt IsNot Nothing Then
+                    For Each dr As DataRow In dt.Rows
+                        If dr.RowState <> DataRowState.Deleted Then cbo.Items.Add(New Item(dr))
+                    Next
+                End If
+                aaValueCode = oldCode
+                mLoading = False
+                txtName.Text = aaValueName
+                If aaValueCode <> oldCode Then RaiseEvent aaItemChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        ''' <summary>The selected code, "" when none; setting an unknown or empty code clears the selection.</summary>
+        Public Property aaValueCode As String
+            Get
+                Return If(cbo.SelectedItem Is Nothing, "", CType(cbo.SelectedItem, Item).Code)
+            End Get
+            Set(ByVal value As String)
+                For i As Integer = 0 To cbo.Items.Count - 1
+                    If CType(cbo.Items(i), Item).Code = value And value <> "" Then
+                        cbo.SelectedIndex = i
+                        Exit Property
+                    End If
+                Next
+                cbo.SelectedIndex = -1
+            End Set
+        End Property
+
+        ''' <summary>The selected item's name, "" when none; setting a name selects its item.</summary>
+        Public Property aaValueName As String
+            Get
+                Return If(cbo.SelectedItem Is Nothing, "", CType(cbo.SelectedItem, Item).Name)
+            End Get
+            Set(ByVal value As String)
+                For i As Integer = 0 To cbo.Items.Count - 1
+                    If CType(cbo.Items(i), Item).Name = value And value <> "" Then
+                        cbo.SelectedIndex = i
+                        Exit Property
+                    End If
+                Next
+                cbo.SelectedIndex = -1
+            End Set
+        End Property
+
+        Public Property aaSelectIndex As Integer
+            Get
+                Return cbo.SelectedIndex
+            End Get
+            Set(ByVal value As Integer)
+                If value < cbo.Items.Count Then cbo.SelectedIndex = value
+            End Set
+        End Property
+
+        Public Property aaLabel As String
+            Get
+                Return lbl.Text
+            End Get
+            Set(ByVal value As String)
+                lbl.Text = value
+            End Set
+        End Property
+
+        Public Property aaLabelWidth As Integer
+            Get
+                Return lbl.Width
+            End Get
+            Set(ByVal value As Integer)
+                lbl.Width = value
+            End Set
+        End Property
+
+        Public Property aaForeColorLabel As Color
+            Get
+                Return lbl.ForeColor
+            End Get
+            Set(ByVal value As Color)
+                lbl.ForeColor = value
+            End Set
+        End Property
+
+        Public Property aaCodeWidth As Integer
+            Get
+                Return cbo.Width
+            End Get
+            Set(ByVal value As Integer)
+                cbo.Width = value
+            End Set
+        End Property
+
+        Public Property aaMaxDropDownItems As Integer
+            Get
+                Return cbo.MaxDropDownItems
+            End Get
+            Set(ByVal value As Integer)
+                cbo.MaxDropDownItems = Math.Max(value, 1)
+            End Set
+        End Property
+
+        ''' <summary>Whether the name box beside the list is shown.</summary>
+        Public Property aaVisibleText As Boolean
+            Get
+                Return txtName.Visible
+            End Get
+            Set(ByVal value As Boolean)
+                txtName.Visible = value
+            End Set
+        End Property
+
+        Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
+            MyBase.OnGotFocus(e)
+            cbo.Focus()
+        End Sub
+
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            cbo.DropDownWidth = Math.Max(cbo.Width, Width - lbl.Width)
+        End Sub
+
+        Private Sub cbo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbo.SelectedIndexChanged
+            If mLoading Then Exit Sub
+            txtName.Text = aaValueName
+            RaiseEvent aaItemChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Private Sub cbo_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles cbo.SelectionChangeCommitted
+            RaiseEvent aaItemSelected(Me, EventArgs.Empty)
+        End Sub
+
+        Private Sub cbo_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles cbo.KeyDown
+            If e.KeyCode = Keys.Enter AndAlso aaAcceptNextControl AndAlso Not cbo.DroppedDown AndAlso FindForm() IsNot Nothing Then
+                e.SuppressKeyPress = True
+                FindForm().SelectNextControl(cbo, True, True, True, True)
+            End If
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,69 @@
+' Stand-in for sg_Controls.sg_DateTimePicker, the maker's captioned date box: a label and a
+' DateTimePicker (dd/MM/yyyy); aaValue is the date.
+Namespace sg_Controls
+    Public Class sg_DateTimePicker
+        Inherits UserControl
+
+        Private ReadOnly lbl As New Label With {.Dock = DockStyle.Left, .Width = 100, .TextAlign = ContentAlignment.MiddleLeft}
+        Private WithEvents dtp As New DateTimePicker With {.Dock = DockStyle.Fill, .Format = DateTimePickerFormat.Custom, .CustomFormat = "dd/MM/yyyy"}
+
+        Public Property aaAcceptNextControl As Boolean = True
+        Public Property aaBorderLine As Boolean
+        Public Property aaVisibleText As Boolean = True
+        Public Property aaSeSelectionRange As SelectionRange
+
+        Public Sub New()
+            Controls.Add(dtp)
+            Controls.Add(lbl)
+            Size = New Size(200, 24)
+        End Sub
+
+        Public Property aaValue As Date
+            Get
+                Return dtp.Value
+            End Get
+            Set(ByVal value As Date)
+                dtp.Value = If(value < DateTimePicker.MinimumDateTime, DateTimePicker.MinimumDateTime, value)
+            End Set
+        End Property
+
+        Public Property aaLabel As String
+            Get
+                Return lbl.Text
+            End Get
+            Set(ByVal value As String)
+                lbl.Text = value
+            End Set
+        End Property
+
+        Public Property aaLabelWidth As Integer
+            Get
+                Return lbl.Width
+            End Get
+            Set(ByVal value As Integer)
+                lbl.Width = value
+            End Set
+        End Property
+
+        Public Property aaForeColorLabel As Color
+            Get
+                Return lbl.ForeColor
+            End Get
+            Set(ByVal value As Color)
+                lbl.ForeColor = value
+            End Set
+        End Property
+
+        Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
+            MyBase.OnGotFocus(e)
+            dtp.Focus()
+        End Sub
+
+        Private Sub dtp_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dtp.KeyDown
+            If e.KeyCode = Keys.Enter AndAlso aaAcceptNextControl AndAlso FindForm() IsNot Nothing Then
+                e.SuppressKeyPress = True
+                FindForm().SelectNextControl(dtp, True, True, True, True)
+            End If
+        End Sub
+    End Class
+End Namespace
