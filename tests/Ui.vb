@@ -26,6 +26,26 @@ Public Module Ui
         Next
     End Sub
 
+    ''' <summary>Runs a control's protected On... method, as the user's key or action would.</summary>
+    Public Sub Fire(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    Public Sub Press(ByVal f As Form, ByVal key As Keys)
+        Fire(f, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    Public Function OpenForm(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T).LastOrDefault()
+    End Function
+
+    Public Sub CloseAll()
+        Answer = DialogResult.Yes
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+    End Sub
+
     Public Function Sql(ByVal query As String, ByVal ParamArray values() As Object) As DataTable
         Dim o As New sys_ConData.sys_ConData
         o.Add_NewCommand(query)
@@ -41,7 +61,6 @@ Public Module Ui
                                  "S03T_PhieuTraHangNCC_INFO", "S03T_PhieuTraHangNCC_ITEM", "S00T_NhaCungCap", "S00T_HangHoa", "S00T_KhoHang", "S00T_ThueSuat", "CompanyInfo"}
             Sql("delete from " & t)
         Next
-        Sql("delete from sys_FormatGrid where Width = 3")
         Sql("update sys_Counter set MaDVCS = 0, Counter = 0")
         Sql("insert into S00T_NhaCungCap values ('NCC1', 'Công ty Hoà Bình', '12 Lê Lợi', '0901'), ('NCC2', 'Nhà cung cấp Sao Mai', '5 Trần Phú', '0902')")
         Sql("insert into S00T_HangHoa values ('HH1', 'Gạo', 'kg'), ('HH2', 'Đường', 'kg')")

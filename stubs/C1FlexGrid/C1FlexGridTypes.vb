@@ -150,7 +150,7 @@ Namespace C1.Win.C1FlexGrid
                 If col IsNot Nothing Then col.HeaderText = value
             End Set
         End Property
-        ''' <summary>-1 until set; then the pixel width (a width set below the minimum reads back as set).</summary>
+        ''' <summary>-1 until set (or set to -1); then the pixel width (a width set below the minimum reads back as set).</summary>
         Public Property Width As Integer
             Get
                 If col Is Nothing Then Return dgv.RowHeadersWidth
@@ -161,6 +161,10 @@ Namespace C1.Win.C1FlexGrid
             Set(ByVal value As Integer)
                 If col Is Nothing Then
                     dgv.RowHeadersWidth = Math.Max(value, 4)
+                ElseIf value < 0 Then
+                    ' -1 is the default width again.
+                    col.Tag = Nothing
+                    col.Width = 100
                 Else
                     col.Tag = value
                     col.Width = Math.Max(value, col.MinimumWidth)

@@ -1,6 +1,6 @@
 ' Replacement for sys_Utility.FormSearch, the maker's pick-list dialog: a list that filters as the
-' user types; Enter or a double-click picks the current row (aaItemSelected) and closes; every
-' close raises aaFormClose.
+' user types; Enter or a double-click picks the current row (aaItemSelected) and closes; a close
+' without a pick raises aaFormClose.
 Namespace sys_Utility
     Public Class FormSearch
         Inherits Form
@@ -13,6 +13,7 @@ Namespace sys_Utility
                                                      .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = False, .RowHeadersVisible = False}
         Private dv As DataView
         Private strFindCols() As String
+        Private bChosen As Boolean
 
         Public Sub New()
             Size = New Size(500, 400)
@@ -29,6 +30,7 @@ Namespace sys_Utility
         Public Sub A_LoadInfo(ByVal dt As DataTable, ByVal strCaptions As String, ByVal strWidths As String, ByVal strTitle As String, ByVal strFind As String,
                               ByVal strFindCols As String, ByVal strFormatDate As String, ByVal strFormatNum As String)
             Text = strTitle
+            bChosen = False
             Me.strFindCols = strFindCols.Split("|"c)
             dv = New DataView(dt)
             grd.DataSource = dv
@@ -58,6 +60,7 @@ Namespace sys_Utility
 
         Private Sub ChooseCurrent()
             If grd.CurrentRow Is Nothing Then Exit Sub
+            bChosen = True
             RaiseEvent aaItemSelected(CType(grd.CurrentRow.DataBoundItem, DataRowView).Row, False)
             Close()
         End Sub
@@ -76,7 +79,7 @@ Namespace sys_Utility
         End Sub
 
         Private Sub FormSearch_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-            RaiseEvent aaFormClose()
+            If Not bChosen Then RaiseEvent aaFormClose()
         End Sub
     End Class
 End Namespace
