@@ -9,4 +9,4 @@ runner=$(find "$(dotnet nuget locals global-packages -l | sed 's/^global-package
 cp -r "$runner"/* tests/bin/Debug/net48/
 cd tests/bin/Debug/net48
 export MONO_IOMAP=all
-xvfb-run -a -s "-screen 0 1280x900x24" mono nunit3-console.exe S03MuaHang.Tests.dll --inprocess --noresult
+timeout 900 xvfb-run -a -s "-screen 0 1280x900x24" mono nunit3-console.exe S03MuaHang.Tests.dll --inprocess --noresult "$@"

@@ -31,8 +31,8 @@ Module S03M_MuaHang
             If frm.Name = arr_f(i).Name Then
                 _status = True
                 For k = 1 To TotalForm
-                    If frm.Name = myForm(i).Name Then
-                        myForm(i).Activate()
+                    If myForm(k) IsNot Nothing AndAlso frm.Name = myForm(k).Name Then
+                        myForm(k).Activate()
                         Exit Function
                     End If
                 Next

@@ -66,4 +66,157 @@ Imports C1.Win.C1FlexGrid
         f2.Show()
         Assert.AreEqual("HDM00002", f2.txtID2.aaText)
     End Sub
+    ''' <summary>Job 2 rules: a typed amount gives the price back, a new quantity the amount; a tax rate picked by the user recomputes the totals.</summary>
+    <Test> Public Sub AmountRules()
+        Dim f As New S03F_HoaDonMuaHang
+        f.Show()
+        Dim r As Integer = f.g.Rows.Count - 1
+        Pick(f.g, r, "MaHang", "HH2")
+        Type(f.g, r, "SoLuong", "4")
+        Type(f.g, r, "ThanhTien", "1000")
+        Assert.AreEqual(250D, CDec(f.g(r, "DonGia")))
+        Assert.AreEqual(0, CInt(f.g(r, "STTien")))
+        Type(f.g, r, "SoLuong", "3")
+        Assert.AreEqual(750D, CDec(f.g(r, "ThanhTien")))
+        f.cboThueSuat.Focus()
+        f.cboThueSuat.aaValueCode = "T5"
+        Assert.AreEqual({750D, 37.5D, 787.5D}, {CDec(f.txtTienHang.aaText), CDec(f.txtTienThue.aaText), CDec(f.txtTongTien.aaText)})
+    End Sub
+
+    ''' <summary>Job 3: F4 refuses an invoice without code, supplier, lines or warehouse, or with a bad code, and stores nothing.</summary>
+    <Test> Public Sub SaveChecks()
+        Sql("update sys_Counter set Prefix = null where Name = 'HoaDonMuaHang'")
+        Try
+            Dim f As New S03F_HoaDonMuaHang
+            f.Show()
+            Assert.IsTrue(f.txtID2.Enabled)
+            Press(f, Keys.F4)
+            StringAssert.Contains("Chưa nhập mã phiếu.", Messages(0))
+            StringAssert.Contains("Chưa chọn khách hàng.", Messages(0))
+            StringAssert.Contains("Chưa nhập hàng hoá.", Messages(0))
+            f.txtID2.aaText = "HĐ01"
+            f.cboMaKH.aaValueCode = "NCC1"
+            Dim r As Integer = f.g.Rows.Count - 1
+            Pick(f.g, r, "MaHang", "HH1")
+            f.g(r, "MaKho") = ""
+            Press(f, Keys.F4)
+            Assert.AreEqual("Mã phiếu không được có chữ tiếng Việt có dấu." & vbCrLf & "Lưới dữ liệu chưa nhập kho hàng.", Messages(1))
+            f.txtID2.aaText = "HD#01"
+            Press(f, Keys.F4)
+            StringAssert.StartsWith("Mã phiếu không được có ký tự đặc biệt.", Messages(2))
+            Assert.AreEqual(0, Sql("select * from S03T_HoaDonMua_INFO").Rows.Count)
+            f.txtID2.aaText = "HD-01"
+            Pick(f.g, r, "MaKho", "K2")
+            Press(f, Keys.F4)
+            Assert.AreEqual("Lưu thành công!", Messages(3))
+            Assert.AreEqual("HD-01", Sql("select ID2 from S03T_HoaDonMua_INFO").Rows(0)(0))
+        Finally
+            Sql("update sys_Counter set Prefix = 'HDM' where Name = 'HoaDonMuaHang'")
+        End Try
+    End Sub
+
+    ''' <summary>Job 2: a save whose item table fails leaves both tables and the counters unchanged.</summary>
+    <Test> Public Sub FailedSaveLeavesNothing()
+        Sql("create trigger FailItem before insert on S03T_HoaDonMua_ITEM for each row signal sqlstate '45000' set message_text = 'hong'")
+        Try
+            NewInvoice()
+            StringAssert.StartsWith("Lưu thất bại!", Messages.Last())
+            Assert.AreEqual(0, Sql("select * from S03T_HoaDonMua_INFO").Rows.Count)
+            Assert.AreEqual(0, Sql("select MaDVCS + Counter from sys_Counter where Name = 'HoaDonMuaHang'").Rows(0)(0))
+        Finally
+            Sql("drop trigger FailItem")
+        End Try
+    End Sub
+
+    ''' <summary>Job 4: a stored invoice opens read-only, F2 edits, F4 stores the edit, F5 voids it.</summary>
+    <Test> Public Sub OpenEditVoid()
+        Dim ID1 As String = NewInvoice().txtID1.aaText
+        Dim f As New S03F_HoaDonMuaHang(ID1, New sys_ConData.sys_ConData, New sg_Sercurity.sg_Sercurity, "v", "")
+        f.Show()
+        Assert.AreEqual({"HDM00001", "NCC1", "12 Lê Lợi"}, {f.txtID2.aaText, f.cboMaKH.aaValueCode, f.txtDiaChi.aaText})
+        Assert.AreEqual(1, f.g.Rows.Count - f.g.Rows.Fixed)
+        Assert.IsFalse(f.btnF4.Enabled)
+        Assert.IsFalse(f.cboMaKH.Enabled)
+        Press(f, Keys.F2)
+        f.txtGhiChu.aaText = "đã sửa"
+        Type(f.g, 1, "SoLuong", "6")
+        Press(f, Keys.F4)
+        Assert.AreEqual(New Object() {"đã sửa", 120000D, 132000D}, Sql("select GhiChu, TienHang, TongTien from S03T_HoaDonMua_INFO").Rows(0).ItemArray)
+        Assert.AreEqual(6D, Sql("select SoLuong from S03T_HoaDonMua_ITEM").Rows(0)(0))
+        Press(f, Keys.F5)
+        Assert.AreEqual("Xoá thành công!", Messages.Last())
+        Assert.IsFalse(f.Visible)
+        Assert.AreEqual(New Object() {1, 1}, Sql("select i.Huy, t.Huy from S03T_HoaDonMua_INFO i join S03T_HoaDonMua_ITEM t on t.ID1 = i.ID1").Rows(0).ItemArray)
+    End Sub
+
+    ''' <summary>Job 5: F6 finds a purchase order; its lines and tax rate land in the invoice.</summary>
+    <Test> Public Sub InvoiceFromOrder()
+        Dim order As S03F_DonDatHangMua = DonDatHangTests.NewOrder()
+        Dim f As New S03F_HoaDonMuaHang
+        f.Show()
+        Dim lines As Integer = -1
+        OnDialog(Sub(d) CType(d, S03F_DKL_DonDatHang).btnNhan.PerformClick())
+        OnDialog(Sub(d)
+                     Dim s As S03F_Search_DonDatHang = d
+                     s.g.Row = 1
+                     s.btnXemCT.PerformClick()
+                     lines = s.gChiTiet.Rows.Count - 1
+                     s.btnChon.PerformClick()
+                 End Sub)
+        Press(f, Keys.F6)
+        Assert.AreEqual(1, lines)
+        Assert.AreEqual({order.txtID1.aaText, "DDH00001"}, {f.txtDonDatHang.aaText, f.txtDonDatHang2.aaText})
+        Assert.AreEqual("T10", f.cboThueSuat.aaValueCode)
+        Assert.AreEqual({"HH2", 3D, 40000D, 120000D}, {f.g(1, "MaHang"), f.g(1, "SoLuong"), f.g(1, "DonGia"), f.g(1, "ThanhTien")})
+        Assert.AreEqual(132000D, CDec(f.txtTongTien.aaText))
+    End Sub
+
+    ''' <summary>Job 6: F9 on a saved invoice shows the report with company, header, lines and formats.</summary>
+    <Test> Public Sub PrintInvoice()
+        Press(NewInvoice(), Keys.F9)
+        Dim rpt As POSReport.frmReport = OpenForm(Of POSReport.frmReport)()
+        Assert.AreEqual("S03F_HoaDonMuaHang", rpt.Text)
+        Dim tabs As TabControl = rpt.Controls("tabs")
+        Assert.AreEqual({"dtCompany", "dtInfo", "dtItem", "ThamSo"}, tabs.TabPages.Cast(Of TabPage).Select(Function(p) p.Name).ToArray())
+        Dim info As DataTable = CType(tabs.TabPages(1).Controls("grid"), DataGridView).DataSource
+        Assert.AreEqual({"HDM00001", "Công ty Hoà Bình"}, {info.Rows(0)("ID2"), info.Rows(0)("TenKH")})
+    End Sub
+
+    ''' <summary>Job 13: a layout saved with F11 comes back when the screen reopens; a column 0-5 wide is hidden.</summary>
+    <Test> Public Sub GridLayoutIsSaved()
+        Dim f As New S03F_HoaDonMuaHang
+        f.Show()
+        f.g.Cols("TenKho").Width = 4
+        f.g.Cols("MaHang").Caption = "Mã HH"
+        Press(f, Keys.F11)
+        CloseAll()
+        Try
+            f = New S03F_HoaDonMuaHang
+            f.Show()
+            Assert.IsFalse(f.g.Cols("TenKho").Visible)
+            Assert.AreEqual("Mã HH", f.g.Cols("MaHang").Caption)
+        Finally
+            Sql("update sys_FormatGrid set Width = 150 where FormKey = 'S03F_HoaDonMuaHang.g' and ColName = 'TenKho'")
+            Sql("update sys_FormatGrid set Caption = 'Mã hàng' where FormKey = 'S03F_HoaDonMuaHang.g' and ColName = 'MaHang'")
+        End Try
+    End Sub
+
+    ''' <summary>Job 14: the refresh link reloads the lookups and keeps the dates; closing an unsaved invoice asks first.</summary>
+    <Test> Public Sub RefreshAndClose()
+        Dim f As New S03F_HoaDonMuaHang
+        f.Show()
+        f.dtpNgayHT.aaValue = #1/2/2020#
+        Sql("insert into S00T_NhaCungCap values ('NCC3', 'Mới', '', '')")
+        Fire(f.lnkRefesh, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+        Assert.AreEqual(#1/2/2020#, f.dtpNgayHT.aaValue)
+        f.cboMaKH.aaValueCode = "NCC3"
+        Assert.AreEqual("Mới", f.cboMaKH.aaValueName)
+        Answer = DialogResult.No
+        f.Close()
+        Assert.IsTrue(f.Visible)
+        Assert.AreEqual(MsgCloseV, Messages.Last())
+        Answer = DialogResult.Yes
+        f.Close()
+        Assert.IsFalse(f.Visible)
+    End Sub
 End Class

@@ -1,5 +1,6 @@
 <TestFixture> Public Class MainTests
     <SetUp> Public Sub SetUp()
+        CloseAll()
         ResetData()
     End Sub
 
@@ -11,7 +12,7 @@
                        (main.Button3, GetType(S03F_BK_PhieuTraHangNCC)), (main.Button4, GetType(S03F_PhieuTraHangNCC)),
                        (main.Button5, GetType(S03F_BK_DonDatHang)), (main.Button6, GetType(S03F_DonDatHangMua))}
         For Each s In screens
-            OnDialog(Sub(f) CType(f.Controls.Find("btnNhan", True)(0), Button).PerformClick())
+            If s.Item2.Name.Contains("_BK_") Then OnDialog(Sub(f) CType(f.Controls.Find("btnNhan", True)(0), Button).PerformClick())
             s.Item1.PerformClick()
             Dim opened = Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType() Is s.Item2).ToList()
             Assert.AreEqual(1, opened.Count, s.Item2.Name)

@@ -5,6 +5,7 @@ Public Module Ui
     Public Answer As DialogResult = DialogResult.Yes
     Private ReadOnly Dialogs As New Queue(Of Action(Of Form))
     Private ReadOnly Seen As New HashSet(Of Form)
+    Private ReadOnly Shown As New HashSet(Of Form)
     Private WithEvents Tick As New Timer With {.Interval = 50, .Enabled = True}
 
     ''' <summary>Queues what to do with the next modal window that is not a message box.</summary>
@@ -14,14 +15,17 @@ Public Module Ui
 
     Private Sub Tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Tick.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Modal OrElse Seen.Contains(f) Then Continue For
+            If Not f.Modal OrElse Not f.Visible OrElse Seen.Contains(f) Then Continue For
+            ' A window is answered on the tick after the one that first saw it shown.
+            If Shown.Add(f) Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
                 Seen.Add(f)
                 Messages.Add(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
-                f.DialogResult = Answer
+                f.BeginInvoke(Sub() f.DialogResult = Answer)
             ElseIf Dialogs.Count > 0 Then
                 Seen.Add(f)
-                Dialogs.Dequeue()(f)
+                Dim handler As Action(Of Form) = Dialogs.Dequeue()
+                f.BeginInvoke(Sub() handler(f))
             End If
         Next
     End Sub
@@ -68,6 +72,7 @@ Public Module Ui
         Sql("insert into S00T_ThueSuat values ('T10', '10'), ('T5', '5')")
         Sql("insert into CompanyInfo values ('Công ty Thử', '1 Đường Thử', '0281')")
         Messages.Clear()
+        Dialogs.Clear()
         Answer = DialogResult.Yes
     End Sub
 End Module

@@ -189,6 +189,8 @@ Namespace C1.Win.C1FlexGrid
             st.ForeColor = style.ForeColor
             st.Font = style.Font
             dgv(col - 1, row - 1).Style = st
+            ' The row grows to the style's font, or the grid draws no text in it.
+            If style.Font IsNot Nothing Then dgv.Rows(row - 1).Height = Math.Max(dgv.Rows(row - 1).Height, style.Font.Height + 6)
         End Sub
 
         ''' <summary>

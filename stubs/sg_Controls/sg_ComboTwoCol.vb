@@ -172,10 +172,8 @@ Namespace sg_Controls
             If mLoading Then Exit Sub
             txtName.Text = aaValueName
             RaiseEvent aaItemChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Private Sub cbo_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles cbo.SelectionChangeCommitted
-            RaiseEvent aaItemSelected(Me, EventArgs.Empty)
+            ' A change while the list has the focus is the user's pick, by mouse or by the arrow keys.
+            If cbo.Focused Then RaiseEvent aaItemSelected(Me, EventArgs.Empty)
         End Sub
 
         Private Sub cbo_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles cbo.KeyDown

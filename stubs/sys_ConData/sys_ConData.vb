@@ -69,7 +69,11 @@ Namespace sys_ConData
 
         Public Function ExecCommand_ReturnTable(ByVal cmd As MySqlCommand) As DataTable
             Dim dt As New DataTable
-            Call New MySqlDataAdapter(cmd).Fill(dt)
+            Try
+                Call New MySqlDataAdapter(cmd).Fill(dt)
+            Finally
+                Release()
+            End Try
             Return dt
         End Function
 
@@ -87,7 +91,16 @@ Namespace sys_ConData
         End Function
 
         Public Sub ExecCommand_NoReturn(ByVal cmd As MySqlCommand)
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
+            Finally
+                Release()
+            End Try
+        End Sub
+
+        ' Outside a transaction the connection goes back to the pool after each command.
+        Private Sub Release()
+            If trans Is Nothing Then cnn.Close()
         End Sub
 
         ''' <summary>
@@ -144,11 +157,13 @@ Namespace sys_ConData
         Public Sub CommitTransaction()
             trans.Commit()
             trans = Nothing
+            Release()
         End Sub
 
         Public Sub RollBackTransaction()
             If trans IsNot Nothing Then trans.Rollback()
             trans = Nothing
+            Release()
         End Sub
     End Class
 End Namespace

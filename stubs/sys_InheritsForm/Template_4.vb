@@ -12,9 +12,19 @@ Namespace sys_InheritsForm
         Public Event aaSaveFormatGrids(ByVal sender As Object, ByVal e As EventArgs)
 
         Public Sub New()
+            ' The font the designers measured (AutoScaleDimensions 7 x 16).
+            Font = New Font("Microsoft Sans Serif", 9.75!)
             ClientSize = New Size(784, 562)
             KeyPreview = True
             Controls.AddRange(New Control() {btnF1, btnF11, btnESC})
+        End Sub
+
+        ' A form that closes itself in Load is disposed inside Show; Show then ends quietly.
+        Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+            Try
+                MyBase.SetVisibleCore(value)
+            Catch ex As ObjectDisposedException When IsDisposed
+            End Try
         End Sub
 
         Private Sub Template_4_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown

@@ -33,17 +33,18 @@ Namespace sys_Utility
             bChosen = False
             Me.strFindCols = strFindCols.Split("|"c)
             dv = New DataView(dt)
-            grd.DataSource = dv
+            grd.AutoGenerateColumns = False
+            grd.Columns.Clear()
             Dim captions() As String = strCaptions.Split("|"c), widths() As String = strWidths.Split("|"c)
-            For i As Integer = 0 To grd.Columns.Count - 1
-                Dim col As DataGridViewColumn = grd.Columns(i)
-                col.Visible = i < captions.Length AndAlso Val(widths(i)) > 0
-                If Not col.Visible Then Continue For
-                col.HeaderText = captions(i)
-                col.Width = Val(widths(i))
+            For i As Integer = 0 To Math.Min(captions.Length, dt.Columns.Count) - 1
+                Dim col As New DataGridViewTextBoxColumn With {.DataPropertyName = dt.Columns(i).ColumnName, .HeaderText = captions(i)}
+                col.Visible = Val(widths(i)) > 0
+                If col.Visible Then col.Width = Val(widths(i))
                 If dt.Columns(i).DataType Is GetType(Date) Then col.DefaultCellStyle.Format = strFormatDate
                 If dt.Columns(i).DataType Is GetType(Decimal) Or dt.Columns(i).DataType Is GetType(Double) Then col.DefaultCellStyle.Format = strFormatNum
+                grd.Columns.Add(col)
             Next
+            grd.DataSource = dv
             txtFind.Text = strFind
             Filter()
             ActiveControl = txtFind
@@ -71,6 +72,11 @@ Namespace sys_Utility
                 ChooseCurrent()
             ElseIf e.KeyCode = Keys.Escape Then
                 Close()
+            ElseIf (e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up) And ActiveControl Is txtFind And grd.Rows.Count > 0 Then
+                ' The arrows move through the list while the user types in the find box.
+                Dim r As Integer = If(grd.CurrentRow Is Nothing, 0, grd.CurrentRow.Index) + If(e.KeyCode = Keys.Down, 1, -1)
+                grd.CurrentCell = grd.Rows(Math.Max(0, Math.Min(r, grd.Rows.Count - 1))).Cells(0)
+                e.Handled = True
             End If
         End Sub
 
