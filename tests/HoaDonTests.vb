@@ -24,11 +24,11 @@ Imports C1.Win.C1FlexGrid
         g.OnKeyDownEdit(New KeyEditEventArgs(row, g.Cols(col).Index, New KeyEventArgs(Keys.Enter)))
     End Sub
 
-    ''' <summary>A new invoice from NCC1 with one line of 5 x 20,000 of HH1 at 10% tax.</summary>
-    Public Shared Function NewInvoice() As S03F_HoaDonMuaHang
+    ''' <summary>A new invoice from NCC1 (or MaKH) with one line of 5 x 20,000 of HH1 at 10% tax.</summary>
+    Public Shared Function NewInvoice(Optional ByVal MaKH As String = "NCC1") As S03F_HoaDonMuaHang
         Dim f As New S03F_HoaDonMuaHang
         f.Show()
-        f.cboMaKH.aaValueCode = "NCC1"
+        f.cboMaKH.aaValueCode = MaKH
         f.cboThueSuat.aaValueCode = "T10"
         Dim r As Integer = f.g.Rows.Count - 1
         Pick(f.g, r, "MaHang", "HH1")

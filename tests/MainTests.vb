@@ -14,7 +14,7 @@
         For Each s In screens
             If s.Item2.Name.Contains("_BK_") Then OnDialog(Sub(f) CType(f.Controls.Find("btnNhan", True)(0), Button).PerformClick())
             s.Item1.PerformClick()
-            Dim opened = Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType() Is s.Item2).ToList()
+            Dim opened = Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType() Is s.Item2 AndAlso Not f.IsDisposed).ToList()
             Assert.AreEqual(1, opened.Count, s.Item2.Name)
             Assert.IsTrue(opened(0).Visible, s.Item2.Name)
             Answer = DialogResult.Yes
