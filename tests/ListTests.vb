@@ -19,14 +19,17 @@
         Return Enumerable.Range(g.Rows.Fixed, g.Rows.Count - g.Rows.Fixed).Select(Function(r) g(r, col)).ToArray()
     End Function
 
-    ''' <summary>Job 9: the invoice list shows the matching invoices and a totals row; quick filter, F3, F6; Cancel closes it.</summary>
+    ''' <summary>Job 9: the invoice list shows the matching invoices up to the whole last day and a totals row; quick filter, F3, F6; Cancel closes it.</summary>
     <Test> Public Sub InvoiceList()
         HoaDonTests.NewInvoice()
         HoaDonTests.NewInvoice("NCC2")
         HoaDonTests.NewInvoice()
         Sql("update S03T_HoaDonMua_INFO set Huy = 1 where ID2 = 'HDM00003'")
         CloseAll()
-        Criteria(Of S03F_DKL_HoaDonMuaHang)(Sub(d) d.cboMaKH.aaValueCode = "NCC1")
+        Criteria(Of S03F_DKL_HoaDonMuaHang)(Sub(d)
+                                                d.cboMaKH.aaValueCode = "NCC1"
+                                                d.dtpDenNgay.aaValue = Today
+                                            End Sub)
         Dim l As New S03F_BK_HoaDonMuaHang
         l.Show()
         Assert.AreEqual({"HDM00001", "TỔNG CỘNG:"}, Column(l.g, "ID2"))
@@ -47,7 +50,7 @@
         Assert.IsTrue(cancelled.IsDisposed)
     End Sub
 
-    ''' <summary>Job 10: the order list shows the orders with a totals row; F2 opens one read-only.</summary>
+    ''' <summary>Job 10: the order list shows the orders with a totals row; the quick filter; F2 opens one read-only.</summary>
     <Test> Public Sub OrderList()
         DonDatHangTests.NewOrder()
         Criteria(Of S03F_DKL_DonDatHang)(Sub(d) d.txtTenHD.aaText = "gạo")
@@ -55,6 +58,11 @@
         l.Show()
         Assert.AreEqual({"DDH00001", "TỔNG CỘNG:"}, Column(l.g, "ID2"))
         Assert.AreEqual({12000D, 12000D}, Column(l.g, "TienCoc"))
+        l.txtID2.aaText = "DDH9"
+        Fire(l.txtID2, "OnValidated", EventArgs.Empty)
+        Assert.AreEqual(0, l.g.Rows.Count - l.g.Rows.Fixed)
+        l.txtID2.aaText = ""
+        Fire(l.txtID2, "OnValidated", EventArgs.Empty)
         l.g.Row = 1
         Press(l, Keys.F2)
         Dim f As S03F_DonDatHangMua = OpenForm(Of S03F_DonDatHangMua)()
