@@ -3,19 +3,16 @@
 ' selected Name. aaItemSelected: the user picked an item; aaItemChanged: the selection changed at all.
 Namespace sg_Controls
     Public Class sg_ComboTwoCol
-        Inherits UserControl
+        Inherits sg_LabelBox
 
         Public Event aaItemSelected(ByVal sender As Object, ByVal e As EventArgs)
         Public Event aaItemChanged(ByVal sender As Object, ByVal e As EventArgs)
 
-        Private ReadOnly lbl As New Label With {.Dock = DockStyle.Left, .Width = 100, .TextAlign = ContentAlignment.MiddleLeft}
         Private WithEvents cbo As New ComboBox With {.Dock = DockStyle.Left, .Width = 100, .DropDownStyle = ComboBoxStyle.DropDownList}
         Private ReadOnly txtName As New TextBox With {.Dock = DockStyle.Fill, .ReadOnly = True, .TabStop = False}
         Private dt As DataTable
         Private mLoading As Boolean
 
-        Public Property aaAcceptNextControl As Boolean = True
-        Public Property aaBorderLine As Boolean
         Public Property aaField3 As String = ""
         Public Property aaField4 As String = ""
         Public Property aaField5 As String = ""
@@ -68,13 +65,7 @@ Namespace sg_Controls
                 Return If(cbo.SelectedItem Is Nothing, "", CType(cbo.SelectedItem, Item).Code)
             End Get
             Set(ByVal value As String)
-                For i As Integer = 0 To cbo.Items.Count - 1
-                    If CType(cbo.Items(i), Item).Code = value And value <> "" Then
-                        cbo.SelectedIndex = i
-                        Exit Property
-                    End If
-                Next
-                cbo.SelectedIndex = -1
+                SelectWhere(Function(it) it.Code = value And value <> "")
             End Set
         End Property
 
@@ -84,15 +75,15 @@ Namespace sg_Controls
                 Return If(cbo.SelectedItem Is Nothing, "", CType(cbo.SelectedItem, Item).Name)
             End Get
             Set(ByVal value As String)
-                For i As Integer = 0 To cbo.Items.Count - 1
-                    If CType(cbo.Items(i), Item).Name = value And value <> "" Then
-                        cbo.SelectedIndex = i
-                        Exit Property
-                    End If
-                Next
-                cbo.SelectedIndex = -1
+                SelectWhere(Function(it) it.Name = value And value <> "")
             End Set
         End Property
+
+        ' Selects the first item that fits, or none.
+        Private Sub SelectWhere(ByVal fits As Func(Of Item, Boolean))
+            Dim found As Item = cbo.Items.Cast(Of Item).FirstOrDefault(fits)
+            cbo.SelectedIndex = If(found Is Nothing, -1, cbo.Items.IndexOf(found))
+        End Sub
 
         Public Property aaSelectIndex As Integer
             Get
@@ -103,32 +94,6 @@ Namespace sg_Controls
             End Set
         End Property
 
-        Public Property aaLabel As String
-            Get
-                Return lbl.Text
-            End Get
-            Set(ByVal value As String)
-                lbl.Text = value
-            End Set
-        End Property
-
-        Public Property aaLabelWidth As Integer
-            Get
-                Return lbl.Width
-            End Get
-            Set(ByVal value As Integer)
-                lbl.Width = value
-            End Set
-        End Property
-
-        Public Property aaForeColorLabel As Color
-            Get
-                Return lbl.ForeColor
-            End Get
-            Set(ByVal value As Color)
-                lbl.ForeColor = value
-            End Set
-        End Property
 
         Public Property aaCodeWidth As Integer
             Get
@@ -177,10 +142,7 @@ Namespace sg_Controls
         End Sub
 
         Private Sub cbo_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles cbo.KeyDown
-            If e.KeyCode = Keys.Enter AndAlso aaAcceptNextControl AndAlso Not cbo.DroppedDown AndAlso FindForm() IsNot Nothing Then
-                e.SuppressKeyPress = True
-                FindForm().SelectNextControl(cbo, True, True, True, True)
-            End If
+            If Not cbo.DroppedDown Then EnterMovesOn(cbo, e)
         End Sub
     End Class
 End Namespace

@@ -2,13 +2,10 @@
 ' DateTimePicker (dd/MM/yyyy); aaValue is the date.
 Namespace sg_Controls
     Public Class sg_DateTimePicker
-        Inherits UserControl
+        Inherits sg_LabelBox
 
-        Private ReadOnly lbl As New Label With {.Dock = DockStyle.Left, .Width = 100, .TextAlign = ContentAlignment.MiddleLeft}
         Private WithEvents dtp As New DateTimePicker With {.Dock = DockStyle.Fill, .Format = DateTimePickerFormat.Custom, .CustomFormat = "dd/MM/yyyy"}
 
-        Public Property aaAcceptNextControl As Boolean = True
-        Public Property aaBorderLine As Boolean
         Public Property aaVisibleText As Boolean = True
         Public Property aaSeSelectionRange As SelectionRange
 
@@ -27,32 +24,6 @@ Namespace sg_Controls
             End Set
         End Property
 
-        Public Property aaLabel As String
-            Get
-                Return lbl.Text
-            End Get
-            Set(ByVal value As String)
-                lbl.Text = value
-            End Set
-        End Property
-
-        Public Property aaLabelWidth As Integer
-            Get
-                Return lbl.Width
-            End Get
-            Set(ByVal value As Integer)
-                lbl.Width = value
-            End Set
-        End Property
-
-        Public Property aaForeColorLabel As Color
-            Get
-                Return lbl.ForeColor
-            End Get
-            Set(ByVal value As Color)
-                lbl.ForeColor = value
-            End Set
-        End Property
 
         Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
             MyBase.OnGotFocus(e)
@@ -60,10 +31,7 @@ Namespace sg_Controls
         End Sub
 
         Private Sub dtp_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dtp.KeyDown
-            If e.KeyCode = Keys.Enter AndAlso aaAcceptNextControl AndAlso FindForm() IsNot Nothing Then
-                e.SuppressKeyPress = True
-                FindForm().SelectNextControl(dtp, True, True, True, True)
-            End If
+            EnterMovesOn(dtp, e)
         End Sub
     End Class
 End Namespace

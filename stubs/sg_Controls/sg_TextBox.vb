@@ -3,16 +3,13 @@
 ' still gives it back as a plain number ("1,234.5" reads "1234.5").
 Namespace sg_Controls
     Public Class sg_TextBox
-        Inherits UserControl
+        Inherits sg_LabelBox
 
         Public Event aaKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         Public Event aaTextChanged(ByVal sender As Object, ByVal e As EventArgs)
 
-        Private ReadOnly lbl As New Label With {.Dock = DockStyle.Left, .Width = 100, .TextAlign = ContentAlignment.MiddleLeft}
         Private WithEvents txt As New TextBox With {.Dock = DockStyle.Fill}
 
-        Public Property aaAcceptNextControl As Boolean = True
-        Public Property aaBorderLine As Boolean
         Public Property aaCustomFormat As String = "##,##0.########"
         Public Property aaDecimalPoint As Boolean
         Public Property aaFormatThousands As Boolean
@@ -51,32 +48,6 @@ Namespace sg_Controls
             End Set
         End Property
 
-        Public Property aaLabel As String
-            Get
-                Return lbl.Text
-            End Get
-            Set(ByVal value As String)
-                lbl.Text = value
-            End Set
-        End Property
-
-        Public Property aaLabelWidth As Integer
-            Get
-                Return lbl.Width
-            End Get
-            Set(ByVal value As Integer)
-                lbl.Width = value
-            End Set
-        End Property
-
-        Public Property aaForeColorLabel As Color
-            Get
-                Return lbl.ForeColor
-            End Get
-            Set(ByVal value As Color)
-                lbl.ForeColor = value
-            End Set
-        End Property
 
         Public Property aaForeColor As Color
             Get
@@ -126,10 +97,7 @@ Namespace sg_Controls
         Private Sub txt_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txt.KeyDown
             RaiseEvent aaKeyDown(Me, e)
             ' Enter moves on to the next control, unless a handler already moved the focus.
-            If e.KeyCode = Keys.Enter AndAlso aaAcceptNextControl AndAlso Not aaMultiline AndAlso txt.Focused AndAlso FindForm() IsNot Nothing Then
-                e.SuppressKeyPress = True
-                FindForm().SelectNextControl(txt, True, True, True, True)
-            End If
+            If Not aaMultiline AndAlso txt.Focused Then EnterMovesOn(txt, e)
         End Sub
 
         Private Sub txt_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txt.KeyPress
