@@ -19,6 +19,21 @@ Namespace sys_InheritsForm
             Controls.AddRange(New Control() {btnF1, btnF11, btnESC})
         End Sub
 
+        ' With no window manager, Mono gives the keyboard focus back to no control once a modal dialog
+        ' (a MessageBox) that disabled the form closes; as on Windows, the form that had the focus
+        ' gets it back on its active control (or the next one, if that was disabled meanwhile), so
+        ' that the form's keys keep working.
+        Private hadFocus As Boolean
+
+        Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
+            MyBase.OnEnabledChanged(e)
+            If Not Enabled Then
+                hadFocus = ContainsFocus
+            ElseIf hadFocus AndAlso Not ContainsFocus AndAlso ActiveControl IsNot Nothing Then
+                If ActiveControl.CanFocus Then ActiveControl.Focus() Else SelectNextControl(ActiveControl, True, True, True, True)
+            End If
+        End Sub
+
         ' A form that closes itself in Load is disposed inside Show; Show then ends quietly.
         Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
             Try

@@ -68,9 +68,6 @@ Namespace sys_Utility
             For Each c As Control In InputControls(frm)
                 c.Enabled = IsEnable
             Next
-            ' Focus leaves a control that was disabled, so the form's keys keep working.
-            Dim f As Form = frm.FindForm()
-            If f IsNot Nothing AndAlso f.ActiveControl IsNot Nothing AndAlso Not f.ActiveControl.Enabled Then f.SelectNextControl(f.ActiveControl, True, True, True, True)
         End Sub
 
         ''' <summary>The column's total over the live rows; DBNull counts as nothing.</summary>
