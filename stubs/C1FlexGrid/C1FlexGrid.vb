@@ -61,6 +61,13 @@ Namespace C1.Win.C1FlexGrid
         Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
 
+        ''' <summary>The view the grid shows (Nothing when unbound).</summary>
+        Protected ReadOnly Property View As DataView
+            Get
+                Return mView
+            End Get
+        End Property
+
         ''' <summary>A DataTable (shown through its DefaultView, so RowFilter applies) or a DataView.</summary>
         Public Property DataSource As Object
             Get

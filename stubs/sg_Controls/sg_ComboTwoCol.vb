@@ -20,6 +20,7 @@ Namespace sg_Controls
         Public Property aaVisibleAddNew As Boolean
 
         Public Sub New()
+            Box = cbo
             Controls.Add(txtName)
             Controls.Add(cbo)
             Controls.Add(lbl)
@@ -123,11 +124,6 @@ Namespace sg_Controls
             End Set
         End Property
 
-        Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
-            MyBase.OnGotFocus(e)
-            cbo.Focus()
-        End Sub
-
         Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
             MyBase.OnLayout(e)
             cbo.DropDownWidth = Math.Max(cbo.Width, Width - lbl.Width)
@@ -142,7 +138,7 @@ Namespace sg_Controls
         End Sub
 
         Private Sub cbo_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles cbo.KeyDown
-            If Not cbo.DroppedDown Then EnterMovesOn(cbo, e)
+            If Not cbo.DroppedDown Then EnterMovesOn(e)
         End Sub
     End Class
 End Namespace

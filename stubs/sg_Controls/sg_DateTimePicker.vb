@@ -10,6 +10,7 @@ Namespace sg_Controls
         Public Property aaSeSelectionRange As SelectionRange
 
         Public Sub New()
+            Box = dtp
             Controls.Add(dtp)
             Controls.Add(lbl)
             Size = New Size(200, 24)
@@ -25,13 +26,8 @@ Namespace sg_Controls
         End Property
 
 
-        Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
-            MyBase.OnGotFocus(e)
-            dtp.Focus()
-        End Sub
-
         Private Sub dtp_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dtp.KeyDown
-            EnterMovesOn(dtp, e)
+            EnterMovesOn(e)
         End Sub
     End Class
 End Namespace

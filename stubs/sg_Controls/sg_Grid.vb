@@ -11,8 +11,8 @@ Namespace sg_Controls
 
         ''' <summary>Deletes the bound table's live rows whose aaColNotNull column is empty or DBNull.</summary>
         Public Sub aaDeleteRowNull()
-            Dim dt As DataTable = If(TypeOf DataSource Is DataView, CType(DataSource, DataView).Table, TryCast(DataSource, DataTable))
-            If dt Is Nothing OrElse aaColNotNull = "" Then Exit Sub
+            If View Is Nothing OrElse aaColNotNull = "" Then Exit Sub
+            Dim dt As DataTable = View.Table
             For i As Integer = dt.Rows.Count - 1 To 0 Step -1
                 Dim dr As DataRow = dt.Rows(i)
                 If dr.RowState <> DataRowState.Deleted AndAlso (IsDBNull(dr(aaColNotNull)) OrElse dr(aaColNotNull).ToString().Trim() = "") Then dr.Delete()

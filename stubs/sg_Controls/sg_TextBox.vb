@@ -19,6 +19,7 @@ Namespace sg_Controls
         Public Property aaVisibleText As Boolean = True
 
         Public Sub New()
+            Box = txt
             Controls.Add(txt)
             Controls.Add(lbl)
             Size = New Size(200, 24)
@@ -85,11 +86,6 @@ Namespace sg_Controls
             End Set
         End Property
 
-        Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
-            MyBase.OnGotFocus(e)
-            txt.Focus()
-        End Sub
-
         Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt.TextChanged
             RaiseEvent aaTextChanged(Me, e)
         End Sub
@@ -97,7 +93,7 @@ Namespace sg_Controls
         Private Sub txt_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txt.KeyDown
             RaiseEvent aaKeyDown(Me, e)
             ' Enter moves on to the next control, unless a handler already moved the focus.
-            If Not aaMultiline AndAlso txt.Focused Then EnterMovesOn(txt, e)
+            If Not aaMultiline AndAlso txt.Focused Then EnterMovesOn(e)
         End Sub
 
         Private Sub txt_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txt.KeyPress
