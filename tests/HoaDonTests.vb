@@ -1,5 +1,3 @@
-Imports C1.Win.C1FlexGrid
-
 <TestFixture> Public Class HoaDonTests
     <SetUp> Public Sub SetUp()
         ResetData()
@@ -9,11 +7,16 @@ Imports C1.Win.C1FlexGrid
         CloseAll()
     End Sub
 
-    ''' <summary>Types text into a grid cell and commits it by moving on, as the user would.</summary>
+    ''' <summary>A key pressed in the grid's cell editor.</summary>
+    Public Shared Sub Key(ByVal g As sg_Controls.sg_Grid, ByVal k As Keys)
+        Fire(g.Editor, "OnKeyDown", New KeyEventArgs(k))
+    End Sub
+
+    ''' <summary>Types text into a grid cell and commits it with Enter, as the user would.</summary>
     Public Shared Sub Type(ByVal g As sg_Controls.sg_Grid, ByVal row As Integer, ByVal col As String, ByVal text As String)
         g.StartEditing(row, g.Cols(col).Index)
         g.Editor.Text = text
-        g.StartEditing(row, g.Cols("ID1").Index)
+        Key(g, Keys.Enter)
     End Sub
 
     ''' <summary>Enter in a code cell opens the pick list; the first matching row is picked.</summary>
@@ -21,7 +24,7 @@ Imports C1.Win.C1FlexGrid
         g.StartEditing(row, g.Cols(col).Index)
         g.Editor.Text = text
         OnDialog(Sub(d) Press(d, Keys.Enter))
-        g.OnKeyDownEdit(New KeyEditEventArgs(row, g.Cols(col).Index, New KeyEventArgs(Keys.Enter)))
+        Key(g, Keys.Enter)
     End Sub
 
     ''' <summary>A new invoice from NCC1 (or MaKH) with one line of 5 x 20,000 of HH1 at 10% tax.</summary>
@@ -38,7 +41,7 @@ Imports C1.Win.C1FlexGrid
         Return f
     End Function
 
-    ''' <summary>Job 2: a new invoice is numbered, filled from the catalog, totalled and stored.</summary>
+    ''' <summary>Job 2: a new invoice is numbered, filled from the catalog (Enter in the note field leads to Mã kho), totalled and stored.</summary>
     <Test> Public Sub NewInvoiceIsStored()
         Dim f As New S03F_HoaDonMuaHang
         f.Show()
@@ -47,9 +50,13 @@ Imports C1.Win.C1FlexGrid
         Assert.AreEqual("12 Lê Lợi", f.txtDiaChi.aaText)
         Assert.AreEqual("0901", f.txtDienThoai.aaText)
         f.cboThueSuat.aaValueCode = "T10"
-        Dim r As Integer = f.g.Rows.Count - 1
+        Fire(f.txtGhiChu.Controls.OfType(Of TextBox).First(), "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        f.g.Editor.Text = "K2"
+        OnDialog(Sub(d) Press(d, Keys.Enter))
+        Key(f.g, Keys.Enter)
+        Dim r As Integer = 1
         Pick(f.g, r, "MaHang", "HH")
-        Assert.AreEqual({"HH1", "Gạo", "kg", "K1", "Kho chính"}, {f.g(r, "MaHang"), f.g(r, "TenHang"), f.g(r, "DVT"), f.g(r, "MaKho"), f.g(r, "TenKho")})
+        Assert.AreEqual({"HH1", "Gạo", "kg", "K2", "Kho phụ"}, {f.g(r, "MaHang"), f.g(r, "TenHang"), f.g(r, "DVT"), f.g(r, "MaKho"), f.g(r, "TenKho")})
         Type(f.g, r, "SoLuong", "5")
         Type(f.g, r, "DonGia", "20000")
         Type(f.g, r, "ChiPhi", "3000")
@@ -61,7 +68,7 @@ Imports C1.Win.C1FlexGrid
         Assert.AreEqual({"HDM00001", "NCC1", "T10"}, {info("ID2"), info("MaKH"), info("ThueSuat")})
         Assert.AreEqual({100000D, 10000D, 3000D, 113000D}, {info("TienHang"), info("TienThue"), info("ChiPhi"), info("TongTien")})
         Dim item As DataRow = Sql("select * from S03T_HoaDonMua_ITEM").Rows(0)
-        Assert.AreEqual({info("ID1"), "K1", "HH1", 5D, 20000D, 100000D}, {item("ID1"), item("MaKho"), item("MaHang"), item("SoLuong"), item("DonGia"), item("ThanhTien")})
+        Assert.AreEqual({info("ID1"), "K2", "HH1", 5D, 20000D, 100000D}, {item("ID1"), item("MaKho"), item("MaHang"), item("SoLuong"), item("DonGia"), item("ThanhTien")})
         Dim f2 As New S03F_HoaDonMuaHang
         f2.Show()
         Assert.AreEqual("HDM00002", f2.txtID2.aaText)
@@ -182,21 +189,24 @@ Imports C1.Win.C1FlexGrid
         Assert.AreEqual({"HDM00001", "Công ty Hoà Bình"}, {info.Rows(0)("ID2"), info.Rows(0)("TenKH")})
     End Sub
 
-    ''' <summary>Job 13: a layout saved with F11 comes back when the screen reopens; a column 0-5 wide is hidden.</summary>
+    ''' <summary>Job 13: a layout saved with the F11 button comes back when the screen reopens; a column dragged 0-5 wide is hidden.</summary>
     <Test> Public Sub GridLayoutIsSaved()
         Dim f As New S03F_HoaDonMuaHang
         f.Show()
-        f.g.Cols("TenKho").Width = 4
+        ' The user drags ĐVT to its narrowest and clicks the F11 button, which no control covers.
+        f.g.Controls.OfType(Of DataGridView)().First().Columns("DVT").Width = 5
         f.g.Cols("MaHang").Caption = "Mã HH"
-        Press(f, Keys.F11)
+        Dim btnF11 As Button = f.Controls.OfType(Of Button)().First(Function(b) b.Text = "F11")
+        Assert.AreSame(btnF11, f.GetChildAtPoint(btnF11.Location + New Drawing.Size(5, 5)))
+        btnF11.PerformClick()
         CloseAll()
         Try
             f = New S03F_HoaDonMuaHang
             f.Show()
-            Assert.IsFalse(f.g.Cols("TenKho").Visible)
+            Assert.IsFalse(f.g.Cols("DVT").Visible)
             Assert.AreEqual("Mã HH", f.g.Cols("MaHang").Caption)
         Finally
-            Sql("update sys_FormatGrid set Width = 150 where FormKey = 'S03F_HoaDonMuaHang.g' and ColName = 'TenKho'")
+            Sql("update sys_FormatGrid set Width = 100 where FormKey = 'S03F_HoaDonMuaHang.g' and ColName = 'DVT'")
             Sql("update sys_FormatGrid set Caption = 'Mã hàng' where FormKey = 'S03F_HoaDonMuaHang.g' and ColName = 'MaHang'")
         End Try
     End Sub

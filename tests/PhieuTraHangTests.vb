@@ -17,8 +17,8 @@
         HoaDonTests.Type(f.g, r, "SoLuong", "2")
         f.g.StartEditing(r, f.g.Cols("DonGia").Index)
         OnDialog(Sub(d) Press(d, Keys.Enter))
-        f.g.OnKeyDownEdit(New C1.Win.C1FlexGrid.KeyEditEventArgs(r, f.g.Cols("DonGia").Index, New KeyEventArgs(Keys.F12)))
-        f.g.StartEditing(r, f.g.Cols("ID1").Index)
+        HoaDonTests.Key(f.g, Keys.F12)
+        HoaDonTests.Key(f.g, Keys.Enter)
         Press(f, Keys.F4)
         Return f
     End Function

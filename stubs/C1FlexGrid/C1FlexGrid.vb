@@ -201,14 +201,17 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         ''' <summary>
-        ''' Commits any pending edit, makes (row, col) current and, when AllowEditing is on, opens
-        ''' the editor there with the cell text, or with key when it is not ChrW(0).
+        ''' Commits any pending edit, makes (row, col) current (a hidden column gives the row's first
+        ''' visible cell) and, when AllowEditing is on, opens the editor on the current cell with the
+        ''' cell text, or with key when it is not ChrW(0).
         ''' </summary>
         Public Function StartEditing(ByVal row As Integer, ByVal col As Integer, Optional ByVal key As Char = ChrW(0)) As Boolean
             FinishEditing()
             If row < 1 OrElse row > dgv.Rows.Count OrElse col < 1 OrElse col > dgv.Columns.Count Then Return False
             SelectCell(row, col)
             If Not mAllowEditing Then Return False
+            ' The editor opens on the cell made current: a hidden column gives the row's first visible cell.
+            If dgv.CurrentCell IsNot Nothing Then col = dgv.CurrentCell.ColumnIndex + 1
             mEditRow = row
             mEditCol = col
             RaiseEvent StartEdit(Me, New RowColEventArgs(row, col))
@@ -434,6 +437,11 @@ Namespace C1.Win.C1FlexGrid
 
         Private Sub dgv_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles dgv.DoubleClick
             OnDoubleClick(e)
+        End Sub
+
+        ' A width the user drags is what the column reads back (see Column.Width).
+        Private Sub dgv_ColumnWidthChanged(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs) Handles dgv.ColumnWidthChanged
+            e.Column.Tag = e.Column.Width
         End Sub
 
         Private Sub dgv_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles dgv.Scroll

@@ -150,25 +150,24 @@ Namespace C1.Win.C1FlexGrid
                 If col IsNot Nothing Then col.HeaderText = value
             End Set
         End Property
-        ''' <summary>-1 until set (or set to -1); then the pixel width (a width set below the minimum reads back as set).</summary>
+        ''' <summary>
+        ''' -1 until set or dragged (or set to -1); then the width last set by code (one below the
+        ''' minimum reads back as set) or, after the user drags the column, the width it shows.
+        ''' </summary>
         Public Property Width As Integer
             Get
                 If col Is Nothing Then Return dgv.RowHeadersWidth
                 If col.Tag Is Nothing Then Return -1
-                If col.Width <= col.MinimumWidth Then Return CInt(col.Tag)
-                Return col.Width
+                Return CInt(col.Tag)
             End Get
             Set(ByVal value As Integer)
                 If col Is Nothing Then
                     dgv.RowHeadersWidth = Math.Max(value, 4)
-                ElseIf value < 0 Then
-                    ' -1 is the default width again.
-                    col.Tag = Nothing
-                    col.Width = 100
-                Else
-                    col.Tag = value
-                    col.Width = Math.Max(value, col.MinimumWidth)
+                    Exit Property
                 End If
+                ' The grid's ColumnWidthChanged stores the shown width in Tag; the set value follows.
+                col.Width = If(value < 0, 100, Math.Max(value, col.MinimumWidth))
+                col.Tag = If(value < 0, Nothing, CObj(value))
             End Set
         End Property
         Public Property Visible As Boolean

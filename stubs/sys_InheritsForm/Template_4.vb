@@ -5,8 +5,8 @@ Namespace sys_InheritsForm
     Public Class Template_4
         Inherits Form
 
-        Protected Friend WithEvents btnF1 As New Button With {.Text = "F1", .Size = New Size(22, 20), .Location = New Point(762, -1), .Anchor = AnchorStyles.Top Or AnchorStyles.Right}
-        Protected Friend WithEvents btnF11 As New Button With {.Text = "F11", .Size = New Size(30, 20), .Location = New Point(730, -1), .Anchor = AnchorStyles.Top Or AnchorStyles.Right}
+        Protected Friend WithEvents btnF1 As New Button With {.Text = "F1", .Font = New Font("Microsoft Sans Serif", 6.75!), .Size = New Size(22, 20), .Location = New Point(762, -1), .Anchor = AnchorStyles.Top Or AnchorStyles.Right}
+        Protected Friend WithEvents btnF11 As New Button With {.Text = "F11", .Font = New Font("Microsoft Sans Serif", 6.75!), .Size = New Size(30, 20), .Location = New Point(730, -1), .Anchor = AnchorStyles.Top Or AnchorStyles.Right}
         Protected Friend WithEvents btnESC As New Button With {.Text = "Esc", .Size = New Size(65, 25), .Location = New Point(714, 533), .Anchor = AnchorStyles.Bottom Or AnchorStyles.Right}
 
         Public Event aaSaveFormatGrids(ByVal sender As Object, ByVal e As EventArgs)
@@ -32,6 +32,13 @@ Namespace sys_InheritsForm
             ElseIf hadFocus AndAlso Not ContainsFocus AndAlso ActiveControl IsNot Nothing Then
                 If ActiveControl.CanFocus Then ActiveControl.Focus() Else SelectNextControl(ActiveControl, True, True, True, True)
             End If
+        End Sub
+
+        ' The designers place their own controls over the base buttons: F1 and F11 stay on top.
+        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+            btnF1.BringToFront()
+            btnF11.BringToFront()
+            MyBase.OnLoad(e)
         End Sub
 
         ' A form that closes itself in Load is disposed inside Show; Show then ends quietly.
