@@ -132,7 +132,7 @@ Public Class S03F_BK_DonDatHang
         Try
             If g.Row <= 0 Then Exit Sub
             ' Rows with an empty ID1 are not opened.
-            If g(g.Row, "ID1") = "" Then Exit Sub
+            If g(g.Row, "ID1") & "" = "" Then Exit Sub
             Dim frm As New S03F_DonDatHangMua(g(g.Row, "ID1"), o, sec, lg, strUser)
             CheckFormIsLoad(frm)
         Catch ex As Exception
@@ -256,7 +256,7 @@ Public Class S03F_BK_DonDatHang
     Private Sub g_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles g.DoubleClick
         Try
             If g.Row <= 0 Then Exit Sub
-            If g(g.Row, "ID1") = "" Then Exit Sub
+            If g(g.Row, "ID1") & "" = "" Then Exit Sub
             Dim frm As New S03F_DonDatHangMua(g(g.Row, "ID1"), o, sec, lg, strUser)
             CheckFormIsLoad(frm)
         Catch ex As Exception

@@ -165,7 +165,7 @@ Public Class S03F_BK_HoaDonMuaHang
             ' Row 0 is the header, and a negative value means no row is selected.
             If g.Row <= 0 Then Exit Sub
             ' An empty ID1 means there is no invoice to open.
-            If g(g.Row, "ID1") = "" Then Exit Sub
+            If g(g.Row, "ID1") & "" = "" Then Exit Sub
             Dim aa As New S03F_HoaDonMuaHang(g(g.Row, "ID1"), o, Sec, lg, strUser)
 
             CheckFormIsLoad(aa)
@@ -322,7 +322,7 @@ Public Class S03F_BK_HoaDonMuaHang
     Private Sub g_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles g.DoubleClick
         Try
             If g.Row <= 0 Then Exit Sub
-            If g(g.Row, "ID1") = "" Then Exit Sub
+            If g(g.Row, "ID1") & "" = "" Then Exit Sub
             Dim aa As New S03F_HoaDonMuaHang(g(g.Row, "ID1"), o, Sec, lg, strUser)
             CheckFormIsLoad(aa)
 

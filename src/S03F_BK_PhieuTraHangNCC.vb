@@ -39,16 +39,6 @@ Public Class S03F_BK_PhieuTraHangNCC
         ' first shown.
         aaEventFinding.ShowDialog()
     End Sub
-    Sub New(ByVal objData As sys_ConData.sys_ConData, ByVal objSec As sg_Sercurity.sg_Sercurity, ByVal strLang As String, ByVal User As String)
-        InitializeComponent()
-
-        Sec = objSec
-        lg = strLang
-        o = objData
-        strUser = User
-        aaEventFinding = New S03F_DKL_HoaDonMuaHang(o, Sec, lg)
-        aaEventFinding.ShowDialog()
-    End Sub
     ''' <summary>
     ''' Function keys run their button's handler only while that button is enabled and visible.
     ''' </summary>
@@ -90,7 +80,7 @@ Public Class S03F_BK_PhieuTraHangNCC
             ' Row 0 is the header, and a negative value means no row is selected.
             If g.Row <= 0 Then Exit Sub
             ' An empty ID1 (the totals row) means there is no return to open.
-            If g(g.Row, "ID1") = "" Then Exit Sub
+            If g(g.Row, "ID1") & "" = "" Then Exit Sub
             Dim aa As New S03F_PhieuTraHangNCC(g(g.Row, "ID1"), o, Sec, lg, strUser)
 
             CheckFormIsLoad(aa)
@@ -236,7 +226,7 @@ Public Class S03F_BK_PhieuTraHangNCC
     Private Sub g_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles g.DoubleClick
         Try
             If g.Row <= 0 Then Exit Sub
-            If g(g.Row, "ID1") = "" Then Exit Sub
+            If g(g.Row, "ID1") & "" = "" Then Exit Sub
             Dim aa As New S03F_PhieuTraHangNCC(g(g.Row, "ID1"), o, Sec, lg, strUser)
             CheckFormIsLoad(aa)
 

@@ -11,18 +11,9 @@ Public Class S03F_DKL_HoaDonMuaHang
     Dim sec As sg_Sercurity.sg_Sercurity
     Dim o As sys_ConData.sys_ConData
     Public lg As String = "v"
-    Dim strUser As String = ""
 #End Region
 
 #Region "New"
-    Public Sub New()
-        MyBase.New()
-        InitializeComponent()
-        find = 0
-        sec = New sg_Sercurity.sg_Sercurity
-        lg = "v"
-        o = New sys_ConData.sys_ConData
-    End Sub
     Public Sub New(ByVal objData As sys_ConData.sys_ConData, ByVal objSec As sg_Sercurity.sg_Sercurity, ByVal strLang As String)
         MyBase.New()
         InitializeComponent()

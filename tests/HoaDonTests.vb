@@ -135,11 +135,16 @@
         End Try
     End Sub
 
-    ''' <summary>Job 4: a stored invoice opens read-only, F2 edits, F4 stores the edit, F5 voids it.</summary>
+    ''' <summary>Job 4: a stored invoice opens read-only from the invoice list with F2, F2 edits, F4 stores the edit, F5 voids it.</summary>
     <Test> Public Sub OpenEditVoid()
-        Dim ID1 As String = NewInvoice().txtID1.aaText
-        Dim f As New S03F_HoaDonMuaHang(ID1, New sys_ConData.sys_ConData, New sg_Sercurity.sg_Sercurity, "v", "")
-        f.Show()
+        NewInvoice()
+        CloseAll()
+        OnDialog(Sub(d) CType(d, S03F_DKL_HoaDonMuaHang).btnNhan.PerformClick())
+        Dim l As New S03F_BK_HoaDonMuaHang
+        l.Show()
+        l.g.Row = 1
+        Press(l, Keys.F2)
+        Dim f As S03F_HoaDonMuaHang = OpenForm(Of S03F_HoaDonMuaHang)()
         Assert.AreEqual({"HDM00001", "NCC1", "12 Lê Lợi"}, {f.txtID2.aaText, f.cboMaKH.aaValueCode, f.txtDiaChi.aaText})
         Assert.AreEqual(1, f.g.Rows.Count - f.g.Rows.Fixed)
         Assert.IsFalse(f.btnF4.Enabled)

@@ -53,6 +53,7 @@
     ''' <summary>Job 10: the order list shows the orders with a totals row; the quick filter; F2 opens one read-only.</summary>
     <Test> Public Sub OrderList()
         DonDatHangTests.NewOrder()
+        CloseAll()
         Criteria(Of S03F_DKL_DonDatHang)(Sub(d) d.txtTenHD.aaText = "gạo")
         Dim l As New S03F_BK_DonDatHang
         l.Show()
@@ -70,15 +71,21 @@
         Assert.IsFalse(f.btnF4.Enabled)
     End Sub
 
-    ''' <summary>Job 11: the return list shows the returns with their totals; F2 opens one.</summary>
+    ''' <summary>Job 11: the return list shows the returns with their totals; F2 opens one, and nothing on the totals row.</summary>
     <Test> Public Sub ReturnList()
         HoaDonTests.NewInvoice()
         PhieuTraHangTests.NewReturn()
+        CloseAll()
+        Messages.Clear()
         Criteria(Of S03F_DKL_HoaDonMuaHang)(Sub(d) d.txtMaHang.aaText = "HH1")
         Dim l As New S03F_BK_PhieuTraHangNCC
         l.Show()
         Assert.AreEqual({"PTH00001", "TỔNG CỘNG:"}, Column(l.g, "ID2"))
         Assert.AreEqual({40000D, 40000D}, Column(l.g, "TongTien"))
+        l.g.Row = 2
+        Press(l, Keys.F2)
+        Assert.IsNull(OpenForm(Of S03F_PhieuTraHangNCC)())
+        Assert.IsEmpty(Messages)
         l.g.Row = 1
         Press(l, Keys.F2)
         Assert.AreEqual("PTH00001", OpenForm(Of S03F_PhieuTraHangNCC)().txtID2.aaText)
@@ -105,6 +112,6 @@
         o.Show()
         Press(o, Keys.F8)
         sheet = CType(Application.OpenForms.Cast(Of Form).Last(Function(f) f.Name = "Excel").Tag, Excel.Workbook).Book.Worksheet(1)
-        Assert.AreEqual({"1", "DDH00001", "Hợp đồng gạo"}, {sheet.Cell(8, 1).GetString(), sheet.Cell(8, 2).GetString(), sheet.Cell(8, 4).GetString()})
+        Assert.AreEqual({"Ngày lập", "1", "DDH00001", "Hợp đồng gạo"}, {sheet.Cell(7, 3).GetString(), sheet.Cell(8, 1).GetString(), sheet.Cell(8, 2).GetString(), sheet.Cell(8, 4).GetString()})
     End Sub
 End Class

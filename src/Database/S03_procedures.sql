@@ -155,44 +155,24 @@ CREATE PROCEDURE S03S_GetList_PhieuTraHangNCC(TuNgay VARCHAR(30), DenNgay VARCHA
     SoSeri VARCHAR(50) CHARSET utf8mb4, SoHoaDon VARCHAR(50) CHARSET utf8mb4, MaHang VARCHAR(50) CHARSET utf8mb4,
     MaKho VARCHAR(50) CHARSET utf8mb4, lang VARCHAR(5), Type VARCHAR(10))
 BEGIN
-    IF IFNULL(Type, '') = '1' THEN
-        SELECT h.ID2, h.NgayHT, h.SoHoaDon, h.SoSeri, IFNULL(k.Name, '') AS TenKH,
-               h.TienHang, h.TienThue, h.TongTien, h.GhiChu
-        FROM S03T_PhieuTraHangNCC_INFO h
-        LEFT JOIN S00T_NhaCungCap k ON k.Code = h.MaKH
-        WHERE h.Huy = 0
-          AND (IFNULL(TuNgay, '') = '' OR h.NgayHT >= DATE(TuNgay))
-          AND (IFNULL(DenNgay, '') = '' OR h.NgayHT < DATE(DenNgay) + INTERVAL 1 DAY)
-          AND (IFNULL(MaNV, '') = '' OR h.MaNVLap = MaNV)
-          AND (IFNULL(MaKH, '') = '' OR h.MaKH = MaKH)
-          AND (IFNULL(MaPhieu, '') = '' OR h.ID2 = MaPhieu)
-          AND (IFNULL(SoSeri, '') = '' OR h.SoSeri = SoSeri)
-          AND (IFNULL(SoHoaDon, '') = '' OR h.SoHoaDon = SoHoaDon)
-          AND (IFNULL(MaHang, '') = '' AND IFNULL(MaKho, '') = '' OR EXISTS (
-                SELECT 1 FROM S03T_PhieuTraHangNCC_ITEM d WHERE d.ID1 = h.ID1 AND d.Huy = 0
-                  AND (IFNULL(MaHang, '') = '' OR d.MaHang = MaHang)
-                  AND (IFNULL(MaKho, '') = '' OR d.MaKho = MaKho)))
-        ORDER BY h.NgayHT, h.ID2;
-    ELSE
-        SELECT h.ID1, h.ID2, h.NgayHT, h.SoHoaDon, h.SoSeri, h.MaKH, IFNULL(k.Name, '') AS TenKH,
-               h.TienHang, h.TienThue, h.TongTien, h.GhiChu, IFNULL(n.Name, '') AS TenNVLap
-        FROM S03T_PhieuTraHangNCC_INFO h
-        LEFT JOIN S00T_NhaCungCap k ON k.Code = h.MaKH
-        LEFT JOIN S00T_NhanVien n ON n.Code = h.MaNVLap
-        WHERE h.Huy = 0
-          AND (IFNULL(TuNgay, '') = '' OR h.NgayHT >= DATE(TuNgay))
-          AND (IFNULL(DenNgay, '') = '' OR h.NgayHT < DATE(DenNgay) + INTERVAL 1 DAY)
-          AND (IFNULL(MaNV, '') = '' OR h.MaNVLap = MaNV)
-          AND (IFNULL(MaKH, '') = '' OR h.MaKH = MaKH)
-          AND (IFNULL(MaPhieu, '') = '' OR h.ID2 = MaPhieu)
-          AND (IFNULL(SoSeri, '') = '' OR h.SoSeri = SoSeri)
-          AND (IFNULL(SoHoaDon, '') = '' OR h.SoHoaDon = SoHoaDon)
-          AND (IFNULL(MaHang, '') = '' AND IFNULL(MaKho, '') = '' OR EXISTS (
-                SELECT 1 FROM S03T_PhieuTraHangNCC_ITEM d WHERE d.ID1 = h.ID1 AND d.Huy = 0
-                  AND (IFNULL(MaHang, '') = '' OR d.MaHang = MaHang)
-                  AND (IFNULL(MaKho, '') = '' OR d.MaKho = MaKho)))
-        ORDER BY h.NgayHT, h.ID2;
-    END IF;
+    SELECT h.ID1, h.ID2, h.NgayHT, h.SoHoaDon, h.SoSeri, h.MaKH, IFNULL(k.Name, '') AS TenKH,
+           h.TienHang, h.TienThue, h.TongTien, h.GhiChu, IFNULL(n.Name, '') AS TenNVLap
+    FROM S03T_PhieuTraHangNCC_INFO h
+    LEFT JOIN S00T_NhaCungCap k ON k.Code = h.MaKH
+    LEFT JOIN S00T_NhanVien n ON n.Code = h.MaNVLap
+    WHERE h.Huy = 0
+      AND (IFNULL(TuNgay, '') = '' OR h.NgayHT >= DATE(TuNgay))
+      AND (IFNULL(DenNgay, '') = '' OR h.NgayHT < DATE(DenNgay) + INTERVAL 1 DAY)
+      AND (IFNULL(MaNV, '') = '' OR h.MaNVLap = MaNV)
+      AND (IFNULL(MaKH, '') = '' OR h.MaKH = MaKH)
+      AND (IFNULL(MaPhieu, '') = '' OR h.ID2 = MaPhieu)
+      AND (IFNULL(SoSeri, '') = '' OR h.SoSeri = SoSeri)
+      AND (IFNULL(SoHoaDon, '') = '' OR h.SoHoaDon = SoHoaDon)
+      AND (IFNULL(MaHang, '') = '' AND IFNULL(MaKho, '') = '' OR EXISTS (
+            SELECT 1 FROM S03T_PhieuTraHangNCC_ITEM d WHERE d.ID1 = h.ID1 AND d.Huy = 0
+              AND (IFNULL(MaHang, '') = '' OR d.MaHang = MaHang)
+              AND (IFNULL(MaKho, '') = '' OR d.MaKho = MaKho)))
+    ORDER BY h.NgayHT, h.ID2;
 END //
 
 DELIMITER ;

@@ -128,14 +128,13 @@ Namespace sys_Utility
         Public Shared Sub SaveFormatGrid(ByVal g As C1.Win.C1FlexGrid.C1FlexGrid, ByVal strKey As String, ByVal o As sys_ConData.sys_ConData)
             Dim lg As String = If(LangOfKey.ContainsKey(strKey), LangOfKey(strKey), "v")
             For i As Integer = g.Cols.Fixed To g.Cols.Count - 1
-                o.Add_NewCommand("insert into sys_FormatGrid (FormKey, Lang, ColName, Caption, Width, Ordinal) values (@FormKey, @Lang, @ColName, @Caption, @Width, @Ordinal) " &
-                                 "on duplicate key update Caption = @Caption, Width = @Width, Ordinal = @Ordinal")
+                o.Add_NewCommand("insert into sys_FormatGrid (FormKey, Lang, ColName, Caption, Width) values (@FormKey, @Lang, @ColName, @Caption, @Width) " &
+                                 "on duplicate key update Caption = @Caption, Width = @Width")
                 o.Add_MyParametersCommand("@FormKey", SqlDbType.NVarChar, strKey)
                 o.Add_MyParametersCommand("@Lang", SqlDbType.NVarChar, lg)
                 o.Add_MyParametersCommand("@ColName", SqlDbType.NVarChar, g.Cols(i).Name)
                 o.Add_MyParametersCommand("@Caption", SqlDbType.NVarChar, g.Cols(i).Caption)
                 o.Add_MyParametersCommand("@Width", SqlDbType.Int, If(g.Cols(i).Visible, g.Cols(i).Width, 0))
-                o.Add_MyParametersCommand("@Ordinal", SqlDbType.Int, i)
                 o.ExecCommand_NoReturn(o.Get_NewCommand())
             Next
         End Sub
