@@ -210,7 +210,6 @@ Namespace C1.Win.C1FlexGrid
             If row < 1 OrElse row > dgv.Rows.Count OrElse col < 1 OrElse col > dgv.Columns.Count Then Return False
             SelectCell(row, col)
             If Not mAllowEditing Then Return False
-            ' The editor opens on the cell made current: a hidden column gives the row's first visible cell.
             If dgv.CurrentCell IsNot Nothing Then col = dgv.CurrentCell.ColumnIndex + 1
             mEditRow = row
             mEditCol = col

@@ -161,13 +161,17 @@ Namespace C1.Win.C1FlexGrid
                 Return CInt(col.Tag)
             End Get
             Set(ByVal value As Integer)
+                ' The width goes first: the grid's ColumnWidthChanged stores the shown width in Tag.
                 If col Is Nothing Then
                     dgv.RowHeadersWidth = Math.Max(value, 4)
-                    Exit Property
+                ElseIf value < 0 Then
+                    ' -1 is the default width again.
+                    col.Width = 100
+                    col.Tag = Nothing
+                Else
+                    col.Width = Math.Max(value, col.MinimumWidth)
+                    col.Tag = value
                 End If
-                ' The grid's ColumnWidthChanged stores the shown width in Tag; the set value follows.
-                col.Width = If(value < 0, 100, Math.Max(value, col.MinimumWidth))
-                col.Tag = If(value < 0, Nothing, CObj(value))
             End Set
         End Property
         Public Property Visible As Boolean
