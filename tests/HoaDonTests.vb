@@ -27,6 +27,18 @@
         Key(g, Keys.Enter)
     End Sub
 
+    ''' <summary>Types text where the grid's cursor is, as the user does: the first key opens the editor.</summary>
+    Public Shared Sub TypeAtCursor(ByVal g As sg_Controls.sg_Grid, ByVal text As String)
+        Fire(g.Controls.OfType(Of DataGridView)().First(), "OnKeyPress", New KeyPressEventArgs(text(0)))
+        g.Editor.Text = text
+    End Sub
+
+    ''' <summary>The user drags a column of the grid to its narrowest.</summary>
+    Public Shared Sub DragNarrowest(ByVal g As sg_Controls.sg_Grid, ByVal col As String)
+        Dim c As DataGridViewColumn = g.Controls.OfType(Of DataGridView)().First().Columns(col)
+        c.Width = c.MinimumWidth
+    End Sub
+
     ''' <summary>A new invoice from NCC1 (or MaKH) with one line of 5 x 20,000 of HH1 at 10% tax.</summary>
     Public Shared Function NewInvoice(Optional ByVal MaKH As String = "NCC1") As S03F_HoaDonMuaHang
         Dim f As New S03F_HoaDonMuaHang
@@ -41,7 +53,7 @@
         Return f
     End Function
 
-    ''' <summary>Job 2: a new invoice is numbered, filled from the catalog (Enter in the note field leads to Mã kho), totalled and stored.</summary>
+    ''' <summary>Job 2: a new invoice is numbered, filled from the catalog (Enter in the note field leads to Mã kho, an unknown code brings the cursor back there), totalled and stored.</summary>
     <Test> Public Sub NewInvoiceIsStored()
         Dim f As New S03F_HoaDonMuaHang
         f.Show()
@@ -51,7 +63,10 @@
         Assert.AreEqual("0901", f.txtDienThoai.aaText)
         f.cboThueSuat.aaValueCode = "T10"
         Fire(f.txtGhiChu.Controls.OfType(Of TextBox).First(), "OnKeyDown", New KeyEventArgs(Keys.Enter))
-        f.g.Editor.Text = "K2"
+        f.g.Editor.Text = "ZZZ"
+        OnDialog(Sub(d) Press(d, Keys.Escape))
+        Key(f.g, Keys.Enter)
+        TypeAtCursor(f.g, "K2")
         OnDialog(Sub(d) Press(d, Keys.Enter))
         Key(f.g, Keys.Enter)
         Dim r As Integer = 1
@@ -194,12 +209,12 @@
         Assert.AreEqual({"HDM00001", "Công ty Hoà Bình"}, {info.Rows(0)("ID2"), info.Rows(0)("TenKH")})
     End Sub
 
-    ''' <summary>Job 13: a layout saved with the F11 button comes back when the screen reopens; a column dragged 0-5 wide is hidden.</summary>
+    ''' <summary>Job 13: a layout saved with the F11 button comes back when the screen reopens; a column dragged to its narrowest is hidden, on the voucher (Enter after an item pick then skips ĐVT) and on the list.</summary>
     <Test> Public Sub GridLayoutIsSaved()
         Dim f As New S03F_HoaDonMuaHang
         f.Show()
         ' The user drags ĐVT to its narrowest and clicks the F11 button, which no control covers.
-        f.g.Controls.OfType(Of DataGridView)().First().Columns("DVT").Width = 5
+        DragNarrowest(f.g, "DVT")
         f.g.Cols("MaHang").Caption = "Mã HH"
         Dim btnF11 As Button = f.Controls.OfType(Of Button)().First(Function(b) b.Text = "F11")
         Assert.AreSame(btnF11, f.GetChildAtPoint(btnF11.Location + New Drawing.Size(5, 5)))
@@ -210,7 +225,23 @@
             f.Show()
             Assert.IsFalse(f.g.Cols("DVT").Visible)
             Assert.AreEqual("Mã HH", f.g.Cols("MaHang").Caption)
+            Dim r As Integer = f.g.Rows.Count - 1
+            Pick(f.g, r, "MaHang", "HH1")
+            TypeAtCursor(f.g, "7")
+            Key(f.g, Keys.Enter)
+            Assert.AreEqual(7D, f.g(r, "SoLuong"))
+            OnDialog(Sub(d) CType(d, S03F_DKL_HoaDonMuaHang).btnNhan.PerformClick())
+            Dim l As New S03F_BK_HoaDonMuaHang
+            l.Show()
+            DragNarrowest(l.g, "SoSeri")
+            Press(l, Keys.F11)
+            l.Close()
+            OnDialog(Sub(d) CType(d, S03F_DKL_HoaDonMuaHang).btnNhan.PerformClick())
+            l = New S03F_BK_HoaDonMuaHang
+            l.Show()
+            Assert.IsFalse(l.g.Cols("SoSeri").Visible)
         Finally
+            Sql("update sys_FormatGrid set Width = 100 where FormKey = 'S03F_BK_HoaDonMuaHang.g' and ColName = 'SoSeri'")
             Sql("update sys_FormatGrid set Width = 100 where FormKey = 'S03F_HoaDonMuaHang.g' and ColName = 'DVT'")
             Sql("update sys_FormatGrid set Caption = 'Mã hàng' where FormKey = 'S03F_HoaDonMuaHang.g' and ColName = 'MaHang'")
         End Try

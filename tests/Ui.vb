@@ -25,7 +25,12 @@ Public Module Ui
             ElseIf Dialogs.Count > 0 Then
                 Seen.Add(f)
                 Dim handler As Action(Of Form) = Dialogs.Dequeue()
-                f.BeginInvoke(Sub() handler(f))
+                f.BeginInvoke(Sub()
+                                  handler(f)
+                                  ' A dialog that is shown again, such as a pick list, is answered again.
+                                  Seen.Remove(f)
+                                  Shown.Remove(f)
+                              End Sub)
             End If
         Next
     End Sub

@@ -19,6 +19,8 @@ Namespace C1.Win.C1FlexGrid
         Private WithEvents mView As DataView
         Private mDataSource As Object
         Private mEditRow As Integer = -1, mEditCol As Integer = -1, mEditStart As String = ""
+        ' The column the Enter being handled moves on from: the one StartEditing was last asked for.
+        Private mEnterCol As Integer = -1
         ' Values written through Item on the new-row line; they go into the row when it is added.
         Private ReadOnly mNewValues As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         Private mAllowAddNew As Boolean, mAllowEditing As Boolean = True
@@ -87,6 +89,7 @@ Namespace C1.Win.C1FlexGrid
                         col.Name = dc.ColumnName
                         col.HeaderText = dc.ColumnName
                         col.SortMode = DataGridViewColumnSortMode.NotSortable
+                        col.MinimumWidth = 2
                         If dc.DataType Is GetType(Decimal) Or dc.DataType Is GetType(Double) Or dc.DataType Is GetType(Single) Then
                             col.DefaultCellStyle.Format = "#,##0.##"
                             col.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -203,12 +206,13 @@ Namespace C1.Win.C1FlexGrid
         ''' <summary>
         ''' Commits any pending edit, makes (row, col) current (a hidden column gives the row's first
         ''' visible cell) and, when AllowEditing is on, opens the editor on the current cell with the
-        ''' cell text, or with key when it is not ChrW(0).
+        ''' cell text, or with key when it is not ChrW(0). An Enter being handled moves on from col.
         ''' </summary>
         Public Function StartEditing(ByVal row As Integer, ByVal col As Integer, Optional ByVal key As Char = ChrW(0)) As Boolean
             FinishEditing()
             If row < 1 OrElse row > dgv.Rows.Count OrElse col < 1 OrElse col > dgv.Columns.Count Then Return False
             SelectCell(row, col)
+            mEnterCol = col
             If Not mAllowEditing Then Return False
             If dgv.CurrentCell IsNot Nothing Then col = dgv.CurrentCell.ColumnIndex + 1
             mEditRow = row
@@ -231,12 +235,13 @@ Namespace C1.Win.C1FlexGrid
         ''' drops it. The editor's KeyDown comes here; a test can call it to press a key.
         ''' </summary>
         Public Sub OnKeyDownEdit(ByVal e As KeyEditEventArgs)
+            mEnterCol = mEditCol
             RaiseEvent KeyDownEdit(Me, e)
             If e.Handled Then Exit Sub
             If e.KeyCode = Keys.Enter Then
                 e.Handled = True
                 If mEditRow < 1 Then Exit Sub
-                Dim r As Integer = mEditRow, c As Integer = mEditCol
+                Dim r As Integer = mEditRow, c As Integer = mEnterCol
                 FinishEditing()
                 MoveAfterEnter(r, c)
             ElseIf e.KeyCode = Keys.Escape Then
