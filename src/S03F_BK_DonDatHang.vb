@@ -266,9 +266,10 @@ Public Class S03F_BK_DonDatHang
     Private Sub txtMaPhieu_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtID2.Validated, txtTenHD.Validated
         Try
             g.Redraw = False
-            ' Apostrophes are doubled so input such as a'b cannot end the filter string; empty
-            ' boxes become '%%' and keep every row with a value in ID2 and TenHD.
-            dtFind.DefaultView.RowFilter = "ID2 like '%" & Replace(txtID2.aaText, "'", "''") & "%' and TenHD like '%" & Replace(txtTenHD.aaText, "'", "''") & "%'"
+            ' LikeText keeps typed text such as a'b or [ from breaking the filter; empty boxes
+            ' become '%%' and keep every row with a value in ID2 and TenHD. The totals row, the one
+            ' without ID1, always stays.
+            dtFind.DefaultView.RowFilter = "(ID2 like '%" & LikeText(txtID2.aaText) & "%' and TenHD like '%" & LikeText(txtTenHD.aaText) & "%') or ID1 is null"
             FormatGrid()
             g.Redraw = True
         Catch ex As Exception

@@ -334,10 +334,10 @@ Public Class S03F_BK_HoaDonMuaHang
     Private Sub txtMaPhieu_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTenKH.Validated, txtID2.Validated
         Try
             g.Redraw = False
-            ' Both filters always apply together, and an empty box matches every row. Single
-            ' quotes are doubled so typed text cannot end the string literal in the filter
-            ' expression.
-            dtFind.DefaultView.RowFilter = "ID2 like '%" & Replace(txtID2.aaText, "'", "''") & "%' and TenKH like '%" & Replace(txtTenKH.aaText, "'", "''") & "%'"
+            ' Both filters always apply together, and an empty box matches every row. LikeText
+            ' keeps typed quotes and wildcards from breaking the filter expression. The totals
+            ' row, the one without ID1, always stays.
+            dtFind.DefaultView.RowFilter = "(ID2 like '%" & LikeText(txtID2.aaText) & "%' and TenKH like '%" & LikeText(txtTenKH.aaText) & "%') or ID1 is null"
             Call FormatGrid()
             g.Redraw = True
         Catch ex As Exception

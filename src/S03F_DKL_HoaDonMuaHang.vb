@@ -17,7 +17,8 @@ Public Class S03F_DKL_HoaDonMuaHang
     Public Sub New(ByVal objData As sys_ConData.sys_ConData, ByVal objSec As sg_Sercurity.sg_Sercurity, ByVal strLang As String)
         MyBase.New()
         InitializeComponent()
-        find = 0
+        ' Closing the dialog any way but Nhận is a cancel.
+        find = 1
         sec = objSec
         lg = strLang
         o = objData

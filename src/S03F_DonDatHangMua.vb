@@ -265,8 +265,9 @@ Public Class S03F_DonDatHangMua
             strResult &= "Chưa chọn khách hàng." & vbCrLf
             If intActiveEmpty = 0 Then intActiveEmpty = 3
         End If
-        ' Counted after btnF4_Click has removed the blank rows.
-        If dtItem.Rows.Count = 0 Then
+        ' Counted after btnF4_Click has removed the blank rows; Select() leaves out rows marked
+        ' Deleted.
+        If dtItem.Select().Length = 0 Then
             strResult &= "Chưa nhập hàng hoá." & vbCrLf
         End If
 
@@ -293,6 +294,8 @@ Public Class S03F_DonDatHangMua
     Private Sub Save()
         Try
 
+            ' The lines as they stand before the first attempt, for an edit to go back to.
+            Dim bakItem As DataTable = dtItem.Copy()
             ' Up to four attempts (i = 0 to 3). Each attempt runs in its own transaction, and the
             ' exception is rethrown only after the fourth failure.
             For i As Integer = 0 To 3
@@ -349,6 +352,10 @@ Public Class S03F_DonDatHangMua
                         ' Waits 1.5 seconds before the next attempt. This happens only for new
                         ' orders.
                         Thread.Sleep(1500)
+                    Else
+                        ' An edit gets back the line states that the rolled-back writes accepted;
+                        ' GetDataForSave marks the header changed again.
+                        dtItem.Clear() : dtItem.Merge(bakItem)
                     End If
                     ' On the last attempt the error goes to btnF4_Click, which shows the failure
                     ' message.
@@ -401,7 +408,9 @@ Public Class S03F_DonDatHangMua
             txtTienHang.aaText = sys_Utility.sys_Utility.Sum_Col(dtItem, "ThanhTien")
             'Neu co thue xuat thi tinh tien thue
             If cboThueSuat.aaValueCode.ToString.Trim.Length > 0 Then
-                txtTienThue.aaText = CDec(txtTienHang.aaText) * IIf(IsDBNull(cboThueSuat.aaValueName), 0, cboThueSuat.aaValueName) / 100
+                txtTienThue.aaText = CDec(txtTienHang.aaText) * IIf(cboThueSuat.aaValueName & "" = "", 0, cboThueSuat.aaValueName) / 100
+            Else
+                txtTienThue.aaText = 0
             End If
 
             'Tinh tong tien
@@ -605,8 +614,8 @@ Public Class S03F_DonDatHangMua
                 txtDiaChi.aaText = ""
                 txtDienThoai.aaText = ""
             Else
-                txtDiaChi.aaText = dt.Rows(0)("DiaChi")
-                txtDienThoai.aaText = dt.Rows(0)("DienThoai")
+                txtDiaChi.aaText = dt.Rows(0)("DiaChi") & ""
+                txtDienThoai.aaText = dt.Rows(0)("DienThoai") & ""
             End If
         Catch ex As Exception
 

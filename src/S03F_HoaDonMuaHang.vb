@@ -319,8 +319,8 @@ Public Class S03F_HoaDonMuaHang
             If cFocus = 0 Then cFocus = 2
         End If
 
-        ' Rows.Count also counts rows marked Deleted.
-        If dtItem.Rows.Count = 0 Then
+        ' Select() leaves out rows marked Deleted.
+        If dtItem.Select().Length = 0 Then
             strMsg &= "Chưa nhập hàng hoá." & vbCrLf
         End If
 
@@ -379,6 +379,8 @@ Public Class S03F_HoaDonMuaHang
     Private Sub Save()
         Try
             Dim cFor As Integer = 3
+            ' The lines as they stand before the first attempt, for an edit to go back to.
+            Dim bakItem As DataTable = dtItem.Copy()
             For i As Integer = 0 To cFor Step 1
                 Try
                     S03M_MuaHang.o.BeginTransaction()
@@ -436,6 +438,10 @@ Public Class S03F_HoaDonMuaHang
                         ' Waits 1.5 seconds before retrying, and the retry fetches fresh keys from
                         ' the counter.
                         Thread.Sleep(1500)
+                    Else
+                        ' An edit gets back the line states that the rolled-back writes accepted;
+                        ' GetDataForSave marks the header changed again.
+                        dtItem.Clear() : dtItem.Merge(bakItem)
                     End If
 
                     If i = cFor Then Throw ex
@@ -496,7 +502,9 @@ Public Class S03F_HoaDonMuaHang
             txtTienHang.aaText = sys_Utility.sys_Utility.Sum_Col(dtItem, "ThanhTien")
             'Tien thue
             If cboThueSuat.aaValueCode.ToString.Trim.Length > 0 Then
-                txtTienThue.aaText = (CDec(txtTienHang.aaText) * IIf(IsDBNull(CDec(cboThueSuat.aaValueName)), 0, CDec(cboThueSuat.aaValueName))) / 100
+                txtTienThue.aaText = (CDec(txtTienHang.aaText) * CDec(IIf(cboThueSuat.aaValueName & "" = "", 0, cboThueSuat.aaValueName))) / 100
+            Else
+                txtTienThue.aaText = 0
             End If
             txtChiPhi.aaText = sys_Utility.sys_Utility.Sum_Col(dtItem, "ChiPhi")
 
@@ -847,8 +855,8 @@ Public Class S03F_HoaDonMuaHang
                 txtDiaChi.aaText = ""
                 txtDienThoai.aaText = ""
             Else
-                txtDiaChi.aaText = dt.Rows(0)("DiaChi")
-                txtDienThoai.aaText = dt.Rows(0)("DienThoai")
+                txtDiaChi.aaText = dt.Rows(0)("DiaChi") & ""
+                txtDienThoai.aaText = dt.Rows(0)("DienThoai") & ""
             End If
 
         Catch ex As Exception

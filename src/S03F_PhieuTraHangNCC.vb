@@ -340,7 +340,8 @@ Public Class S03F_PhieuTraHangNCC
                 f = 3
             End If
         End If
-        If dtItem.Rows.Count = 0 Then
+        ' Select() leaves out rows marked Deleted.
+        If dtItem.Select().Length = 0 Then
             msg = msg & "Chưa nhập hàng hoá." & vbCrLf
         End If
 
@@ -391,6 +392,8 @@ Public Class S03F_PhieuTraHangNCC
         Try
             Dim i, k As Integer
             k = 3
+            ' The lines as they stand before the first attempt, for an edit to go back to.
+            Dim bakItem As DataTable = dtItem.Copy()
             For i = 0 To k
                 Try
                     o.BeginTransaction()
@@ -446,6 +449,10 @@ Public Class S03F_PhieuTraHangNCC
                         ' Waits 1.5 seconds before the next attempt. With four attempts, a new
                         ' voucher can wait up to 4.5 seconds before the error is shown.
                         System.Threading.Thread.Sleep(1500)
+                    Else
+                        ' An edit gets back the line states that the rolled-back writes accepted;
+                        ' GetDataForSave marks the header changed again.
+                        dtItem.Clear() : dtItem.Merge(bakItem)
                     End If
                     If i = k Then
                         Throw ex
@@ -504,7 +511,9 @@ Public Class S03F_PhieuTraHangNCC
                 ' The tax rate is read from the selected entry's name as a percentage. For
                 ' example, 1,000,000 * 10 / 100 gives tax 100,000 and a total of 1,100,000. An
                 ' empty rate name counts as 0.
-                txtTienThue.aaText = (CDec(txtTienHang.aaText) * IIf(IsDBNull(cboThueSuat.aaValueName), 0, cboThueSuat.aaValueName)) / 100
+                txtTienThue.aaText = (CDec(txtTienHang.aaText) * IIf(cboThueSuat.aaValueName & "" = "", 0, cboThueSuat.aaValueName)) / 100
+            Else
+                txtTienThue.aaText = 0
             End If
             txtTongTien.aaText = CDec(txtTienHang.aaText) + CDec(txtTienThue.aaText)
         Catch ex As Exception
@@ -819,8 +828,8 @@ Public Class S03F_PhieuTraHangNCC
                 txtDiaChi.aaText = ""
                 txtDienThoai.aaText = ""
             Else
-                txtDiaChi.aaText = dt.Rows(0).Item("DiaChi")
-                txtDienThoai.aaText = dt.Rows(0).Item("DienThoai")
+                txtDiaChi.aaText = dt.Rows(0).Item("DiaChi") & ""
+                txtDienThoai.aaText = dt.Rows(0).Item("DienThoai") & ""
             End If
         Catch ex As Exception
 

@@ -218,10 +218,10 @@ Public Class S03F_Search_DonDatHang
     Private Sub txtMaPhieu_aaTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtID2.aaTextChanged, txtTenHD.aaTextChanged
         Try
             ' Both boxes are ANDed, so a row must match both; an empty box gives '%%', which puts
-            ' no limit on that column. Single quotes are doubled so a quote typed by the user
-            ' cannot break the filter expression. Before the first search dtFind is Nothing, and
+            ' no limit on that column. LikeText keeps a quote or wildcard typed by the user from
+            ' breaking the filter expression. Before the first search dtFind is Nothing, and
             ' the exception that causes is ignored here.
-            dtFind.DefaultView.RowFilter = "ID2 like '%" & Replace(txtID2.aaText, "'", "''") & "%' and TenHD like '%" & Replace(txtTenHD.aaText, "'", "''") & "%'"
+            dtFind.DefaultView.RowFilter = "ID2 like '%" & LikeText(txtID2.aaText) & "%' and TenHD like '%" & LikeText(txtTenHD.aaText) & "%'"
             Call FormatGrid()
         Catch ex As Exception
         End Try

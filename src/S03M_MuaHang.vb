@@ -31,12 +31,14 @@ Module S03M_MuaHang
             If frm.Name = arr_f(i).Name Then
                 _status = True
                 For k = 1 To TotalForm
-                    If myForm(k) IsNot Nothing AndAlso frm.Name = myForm(k).Name Then
+                    If myForm(k) Is arr_f(i) Then
                         myForm(k).Activate()
-                        Exit Function
+                        Return _status
                     End If
                 Next
-                Exit Function
+                ' The window's slot was taken by a later one, so it is activated from the open list.
+                arr_f(i).Activate()
+                Return _status
             End If
         Next
         ' The slot index is the open-window count before frm is shown, so it must stay within 0 to
@@ -46,6 +48,18 @@ Module S03M_MuaHang
         myForm(TotalForm) = frm
         TotalForm = TotalForm + 1
         Return _status
+    End Function
+
+    ''' <summary>
+    ''' Text for a RowFilter like '%...%': quotes are doubled, and *, %, [ and ] are bracketed so they
+    ''' match themselves.
+    ''' </summary>
+    Public Function LikeText(ByVal s As String) As String
+        Dim r As String = ""
+        For Each c As Char In s
+            r &= If("*%[]".Contains(c), "[" & c & "]", If(c = "'", "''", c))
+        Next
+        Return r
     End Function
 
     ''' <summary>

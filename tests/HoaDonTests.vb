@@ -150,7 +150,7 @@
         End Try
     End Sub
 
-    ''' <summary>Job 4: a stored invoice opens read-only from the invoice list with F2, F2 edits, F4 stores the edit, F5 voids it.</summary>
+    ''' <summary>Job 4: a stored invoice opens read-only from the invoice list with F2, F2 edits, F4 stores the edit, also after a failed try, F5 voids it.</summary>
     <Test> Public Sub OpenEditVoid()
         NewInvoice()
         CloseAll()
@@ -170,6 +170,19 @@
         Press(f, Keys.F4)
         Assert.AreEqual(New Object() {"đã sửa", 120000D, 132000D}, Sql("select GhiChu, TienHang, TongTien from S03T_HoaDonMua_INFO").Rows(0).ItemArray)
         Assert.AreEqual(6D, Sql("select SoLuong from S03T_HoaDonMua_ITEM").Rows(0)(0))
+        Press(f, Keys.F2)
+        f.g.Row = 1
+        Fire(f.g.Controls.OfType(Of DataGridView)().First(), "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        Pick(f.g, f.g.Rows.Count - 1, "MaHang", "HH2")
+        Sql("create trigger FailItem before insert on S03T_HoaDonMua_ITEM for each row signal sqlstate '45000' set message_text = 'hong'")
+        Try
+            Press(f, Keys.F4)
+            StringAssert.StartsWith("Lưu thất bại!", Messages.Last())
+        Finally
+            Sql("drop trigger FailItem")
+        End Try
+        Press(f, Keys.F4)
+        Assert.AreEqual("HH2", Sql("select group_concat(MaHang) from S03T_HoaDonMua_ITEM").Rows(0)(0))
         Press(f, Keys.F5)
         Assert.AreEqual("Xoá thành công!", Messages.Last())
         Assert.IsFalse(f.Visible)

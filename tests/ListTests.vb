@@ -19,7 +19,7 @@
         Return Enumerable.Range(g.Rows.Fixed, g.Rows.Count - g.Rows.Fixed).Select(Function(r) g(r, col)).ToArray()
     End Function
 
-    ''' <summary>Job 9: the invoice list shows the matching invoices up to the whole last day and a totals row; quick filter, F3, F6; Cancel closes it.</summary>
+    ''' <summary>Job 9: the invoice list shows the matching invoices up to the whole last day and a totals row; the quick filter, also on [ and *, keeps the totals row; F3, F6; Cancel closes it.</summary>
     <Test> Public Sub InvoiceList()
         HoaDonTests.NewInvoice()
         HoaDonTests.NewInvoice("NCC2")
@@ -41,7 +41,10 @@
         Assert.AreEqual(220000D, l.g(3, "TongTien"))
         l.txtTenKH.aaText = "Sao"
         Fire(l.txtTenKH, "OnValidated", EventArgs.Empty)
-        Assert.AreEqual({"HDM00002"}, Column(l.g, "ID2"))
+        Assert.AreEqual({"HDM00002", "TỔNG CỘNG:"}, Column(l.g, "ID2"))
+        l.txtID2.aaText = "[*"
+        Fire(l.txtID2, "OnValidated", EventArgs.Empty)
+        Assert.AreEqual({"TỔNG CỘNG:"}, Column(l.g, "ID2"))
         Press(l, Keys.F3)
         Assert.AreEqual("HDM00004", OpenForm(Of S03F_HoaDonMuaHang)().txtID2.aaText)
         OnDialog(Sub(d) CType(d, S03F_DKL_HoaDonMuaHang).btnBoQua.PerformClick())
@@ -50,7 +53,7 @@
         Assert.IsTrue(cancelled.IsDisposed)
     End Sub
 
-    ''' <summary>Job 10: the order list shows the orders with a totals row; the quick filter; F2 opens one read-only.</summary>
+    ''' <summary>Job 10: the order list shows the orders with a totals row; the quick filter keeps the totals row; F2 opens one read-only; closing the criteria closes the list.</summary>
     <Test> Public Sub OrderList()
         DonDatHangTests.NewOrder()
         CloseAll()
@@ -61,7 +64,7 @@
         Assert.AreEqual({12000D, 12000D}, Column(l.g, "TienCoc"))
         l.txtID2.aaText = "DDH9"
         Fire(l.txtID2, "OnValidated", EventArgs.Empty)
-        Assert.AreEqual(0, l.g.Rows.Count - l.g.Rows.Fixed)
+        Assert.AreEqual({"TỔNG CỘNG:"}, Column(l.g, "ID2"))
         l.txtID2.aaText = ""
         Fire(l.txtID2, "OnValidated", EventArgs.Empty)
         l.g.Row = 1
@@ -69,6 +72,10 @@
         Dim f As S03F_DonDatHangMua = OpenForm(Of S03F_DonDatHangMua)()
         Assert.AreEqual("DDH00001", f.txtID2.aaText)
         Assert.IsFalse(f.btnF4.Enabled)
+        OnDialog(Sub(d) d.Close())
+        Dim closed As New S03F_BK_DonDatHang
+        closed.Show()
+        Assert.IsTrue(closed.IsDisposed)
     End Sub
 
     ''' <summary>Job 11: the return list shows the returns with their totals; F2 opens one, and nothing on the totals row.</summary>

@@ -23,7 +23,7 @@
         Return f
     End Function
 
-    ''' <summary>Job 8: F12 on the price fills it from an earlier invoice; the return is stored, edited, voided and printed.</summary>
+    ''' <summary>Job 8: F12 on the price fills it from an earlier invoice; the return is stored, edited (a cleared tax rate leaves no tax), voided and printed.</summary>
     <Test> Public Sub ReturnWithPriceFromInvoice()
         Dim invoice As String = HoaDonTests.NewInvoice().txtID1.aaText
         Dim f As S03F_PhieuTraHangNCC = NewReturn()
@@ -34,6 +34,9 @@
         Press(f, Keys.F9)
         Assert.AreEqual("S03F_PhieuTraHangNCC", OpenForm(Of POSReport.frmReport)().Text)
         Press(f, Keys.F2)
+        f.cboThueSuat.aaValueCode = "T10"
+        HoaDonTests.Type(f.g, 1, "SoLuong", "3")
+        f.cboThueSuat.aaValueCode = ""
         HoaDonTests.Type(f.g, 1, "SoLuong", "1")
         Press(f, Keys.F4)
         Assert.AreEqual(20000D, Sql("select TongTien from S03T_PhieuTraHangNCC_INFO").Rows(0)(0))
