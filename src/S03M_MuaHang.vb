@@ -21,7 +21,8 @@ Module S03M_MuaHang
     Public strUser As String = ""
     ''' <summary>
     ''' Matches open windows by Name, not by instance. If a window with frm's name is already open,
-    ''' frm is not shown; otherwise frm is shown and stored.
+    ''' frm is not shown and the open one is activated; otherwise frm is shown and stored. Gives
+    ''' True when the window was already open.
     ''' </summary>
     Function CheckFormIsLoad(ByVal frm As Form) As Boolean
         Dim _status As Boolean = False
