@@ -39,6 +39,17 @@
         c.Width = c.MinimumWidth
     End Sub
 
+    ''' <summary>Runs a save while every insert into the invoice lines fails; the save reports its failure.</summary>
+    Private Shared Sub SaveWithItemInsertFailing(ByVal save As Action)
+        Sql("create trigger FailItem before insert on S03T_HoaDonMua_ITEM for each row signal sqlstate '45000' set message_text = 'hong'")
+        Try
+            save()
+            StringAssert.StartsWith("Lưu thất bại!", Messages.Last())
+        Finally
+            Sql("drop trigger FailItem")
+        End Try
+    End Sub
+
     ''' <summary>A new invoice from NCC1 (or MaKH) with one line of 5 x 20,000 of HH1 at 10% tax.</summary>
     Public Shared Function NewInvoice(Optional ByVal MaKH As String = "NCC1") As S03F_HoaDonMuaHang
         Dim f As New S03F_HoaDonMuaHang
@@ -139,15 +150,9 @@
 
     ''' <summary>Job 2: a save whose item table fails leaves both tables and the counters unchanged.</summary>
     <Test> Public Sub FailedSaveLeavesNothing()
-        Sql("create trigger FailItem before insert on S03T_HoaDonMua_ITEM for each row signal sqlstate '45000' set message_text = 'hong'")
-        Try
-            NewInvoice()
-            StringAssert.StartsWith("Lưu thất bại!", Messages.Last())
-            Assert.AreEqual(0, Sql("select * from S03T_HoaDonMua_INFO").Rows.Count)
-            Assert.AreEqual(0, Sql("select MaDVCS + Counter from sys_Counter where Name = 'HoaDonMuaHang'").Rows(0)(0))
-        Finally
-            Sql("drop trigger FailItem")
-        End Try
+        SaveWithItemInsertFailing(Sub() NewInvoice())
+        Assert.AreEqual(0, Sql("select * from S03T_HoaDonMua_INFO").Rows.Count)
+        Assert.AreEqual(0, Sql("select MaDVCS + Counter from sys_Counter where Name = 'HoaDonMuaHang'").Rows(0)(0))
     End Sub
 
     ''' <summary>Job 4: a stored invoice opens read-only from the invoice list with F2, F2 edits, F4 stores the edit, also after a failed try, F5 voids it.</summary>
@@ -174,13 +179,7 @@
         f.g.Row = 1
         Fire(f.g.Controls.OfType(Of DataGridView)().First(), "OnKeyDown", New KeyEventArgs(Keys.Delete))
         Pick(f.g, f.g.Rows.Count - 1, "MaHang", "HH2")
-        Sql("create trigger FailItem before insert on S03T_HoaDonMua_ITEM for each row signal sqlstate '45000' set message_text = 'hong'")
-        Try
-            Press(f, Keys.F4)
-            StringAssert.StartsWith("Lưu thất bại!", Messages.Last())
-        Finally
-            Sql("drop trigger FailItem")
-        End Try
+        SaveWithItemInsertFailing(Sub() Press(f, Keys.F4))
         Press(f, Keys.F4)
         Assert.AreEqual("HH2", Sql("select group_concat(MaHang) from S03T_HoaDonMua_ITEM").Rows(0)(0))
         Press(f, Keys.F5)
