@@ -22,7 +22,7 @@ Public Class S03F_BK_DonDatHang
     Private Sub S03F_BK_DonDatHang_aaSaveFormatGrids(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.aaSaveFormatGrids
         SaveFormatGrid(g, "S03F_BK_DonDatHang.g")
     End Sub
-    Private Sub S04F_BK_HoaDonBanSi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub S03F_BK_DonDatHang_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             sec = New sg_Sercurity.sg_Sercurity(strUser, "v")
             sec.aaSet_Control(Me, lg)
@@ -91,32 +91,32 @@ Public Class S03F_BK_DonDatHang
             strFile = System.Windows.Forms.Application.StartupPath & "\BaoCao\Excels\Data\S03F_BK_DonDatHang.xls"
             strTemplate = System.Windows.Forms.Application.StartupPath & "\BaoCao\Excels\S03F_BK_DonDatHang.xls"
             Dim iRow As Integer = 0
-            tmp = New sys_ExportExcel.sys_ExportExcel(FormatNumExcel, FormatDate)
+            oExport = New sys_ExportExcel.sys_ExportExcel(FormatNumExcel, FormatDate)
             oExcel = New Excel.Application
-            tmp.CreateTemplate(strFile, strTemplate, oExcel, wBook, wSheets)
+            oExport.CreateTemplate(strFile, strTemplate, oExcel, wBook, wSheets)
             ' Data starts at sheet row 7. With more than two rows, count - 2 rows are inserted
             ' from row 8, e.g. 5 rows insert 3.
             iRow = 7
             If dtExcel.Rows.Count > 2 Then
-                tmp.InsertRow(oExcel, wBook, wSheets, iRow + 1, dtExcel.Rows.Count - 2)
+                oExport.InsertRow(oExcel, wBook, wSheets, iRow + 1, dtExcel.Rows.Count - 2)
             End If
             For i As Integer = 0 To dtExcel.Rows.Count - 1
                 ' Column 0 gets the 1-based row number and the row's fields start at column 1.
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, i + 1, iRow, 0, -1, -1, False, False, 10, sys_ExportExcel.sys_ExportExcel.isTextAlign.Center)
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, dtExcel.Rows(i), iRow, 1, -1, -1, False, False, 10, sys_ExportExcel.sys_ExportExcel.isTextAlign.Center)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, i + 1, iRow, 0, -1, -1, False, False, 10, sys_ExportExcel.sys_ExportExcel.isTextAlign.Center)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtExcel.Rows(i), iRow, 1, -1, -1, False, False, 10, sys_ExportExcel.sys_ExportExcel.isTextAlign.Center)
                 iRow = iRow + 1
             Next
-            tmp.XuatDuLieu(oExcel, wBook, wSheets, "Từ ngày: " & Format(dTuNgay, "dd/MM/yyyy") & " đến ngày: " & Format(dDenNgay, "dd/MM/yyyy"), 4, 0, , , , , 10, sys_ExportExcel.sys_ExportExcel.isTextAlign.Left)
+            oExport.XuatDuLieu(oExcel, wBook, wSheets, "Từ ngày: " & Format(dTuNgay, "dd/MM/yyyy") & " đến ngày: " & Format(dDenNgay, "dd/MM/yyyy"), 4, 0, , , , , 10, sys_ExportExcel.sys_ExportExcel.isTextAlign.Left)
             If dtCompany.Rows.Count > 0 Then
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyName"), 0, 0, 0, 1)
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyAddress"), 1, 0, 1, 1, , , , , sys_ExportExcel.sys_ExportExcel.isTextAlign.Center)
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("Tel"), 2, 0, 2, 1, , , , , sys_ExportExcel.sys_ExportExcel.isTextAlign.Center)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyName"), 0, 0, 0, 1)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyAddress"), 1, 0, 1, 1, , , , , sys_ExportExcel.sys_ExportExcel.isTextAlign.Center)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("Tel"), 2, 0, 2, 1, , , , , sys_ExportExcel.sys_ExportExcel.isTextAlign.Center)
             End If
-            tmp.CreateTemplate_Destroy(oExcel, wBook, wSheets)
+            oExport.CreateTemplate_Destroy(oExcel, wBook, wSheets)
             Try
                 ' Failing to clear the Data folder is ignored so a finished export is not reported
                 ' as an error.
-                tmp.DeleteAllFileExcel(System.Windows.Forms.Application.StartupPath & "\BaoCao\Excels\Data\")
+                oExport.DeleteAllFileExcel(System.Windows.Forms.Application.StartupPath & "\BaoCao\Excels\Data\")
             Catch ex As Exception
 
             End Try
@@ -124,7 +124,7 @@ Public Class S03F_BK_DonDatHang
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             ' A query failure reaches here after GetList has already shown its own message.
-            tmp.CreateTemplate_Destroy(oExcel, wBook, wSheets)
+            oExport.CreateTemplate_Destroy(oExcel, wBook, wSheets)
             MessageBox.Show("Lỗi: " & vbCrLf & ex.Message, "Thong Bao", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub

@@ -14,7 +14,7 @@ Public Class S03F_BK_HoaDonMuaHang
         SaveFormatGrid(Me.g, "S03F_BK_HoaDonMuaHang.g")
     End Sub
 
-    Private Sub S04F_BK_HoaDonBanSi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub S03F_BK_HoaDonMuaHang_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Sec = New sg_Sercurity.sg_Sercurity(strUser, "v")
             Sec.aaSet_Control(Me, lg)
@@ -117,35 +117,35 @@ Public Class S03F_BK_HoaDonMuaHang
             strTemplate = Application.StartupPath & "\BaoCao\Excels\S03F_BK_HoaDonMuaHang.xls"
 
             Dim i As Integer = 0
-            tmp = New sys_ExportExcel.sys_ExportExcel(FormatNumExcel, FormatDate, True)
+            oExport = New sys_ExportExcel.sys_ExportExcel(FormatNumExcel, FormatDate, True)
             oExcel = New Excel.Application
-            tmp.CreateTemplate(strFile, strTemplate, oExcel, wBook, wSheets, 1)
+            oExport.CreateTemplate(strFile, strTemplate, oExcel, wBook, wSheets, 1)
 
             i = 7
             ' The template already holds two data rows starting at row 7, so only the extra rows
             ' are inserted. For example, 5 rows means 3 inserted rows.
             If dtExcel.Rows.Count > 2 Then
-                tmp.InsertRow(oExcel, wBook, wSheets, i + 1, dtExcel.Rows.Count - 2, 1)
+                oExport.InsertRow(oExcel, wBook, wSheets, i + 1, dtExcel.Rows.Count - 2, 1)
             End If
             For r As Integer = 0 To dtExcel.Rows.Count - 1
                 ' Column 0 gets a 1-based line number, and the row's fields start at column 1.
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, (r + 1).ToString, i, 0, -1, -1, False, False, 10, 1, 1, False, 1)
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, dtExcel.Rows(r), i, 1, -1, -1, False, False, 10, 1, 1, False, 1)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, (r + 1).ToString, i, 0, -1, -1, False, False, 10, 1, 1, False, 1)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtExcel.Rows(r), i, 1, -1, -1, False, False, 10, 1, 1, False, 1)
                 i += 1
             Next
-            tmp.XuatDuLieu(oExcel, wBook, wSheets, "Từ ngày: " & Format(dTuNgay, "dd/MM/yyyy") & " đến ngày: " & Format(dDenNgay, "dd/MM/yyyy"), 4, 0, -1, -1, False, False, 10, 3, 1, False, 1)
+            oExport.XuatDuLieu(oExcel, wBook, wSheets, "Từ ngày: " & Format(dTuNgay, "dd/MM/yyyy") & " đến ngày: " & Format(dDenNgay, "dd/MM/yyyy"), 4, 0, -1, -1, False, False, 10, 3, 1, False, 1)
             If dtCompany.Rows.Count > 0 Then
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyName"), 0, 0, 0, 1, , , , 1, , True)
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyAddress"), 1, 0, 1, 1, , , , 2, , True)
-                tmp.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("Tel"), 2, 0, 2, 1, , , , 2, , True)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyName"), 0, 0, 0, 1, , , , 1, , True)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyAddress"), 1, 0, 1, 1, , , , 2, , True)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("Tel"), 2, 0, 2, 1, , , , 2, , True)
 
             End If
-            tmp.CreateTemplate_Destroy(oExcel, wBook, wSheets)
+            oExport.CreateTemplate_Destroy(oExcel, wBook, wSheets)
 
             ' Failing to clear the Data folder is ignored, so it cannot turn a finished export
             ' into an error.
             Try
-                tmp.DeleteAllFileExcel(Application.StartupPath & "\BaoCao\Excels\Data\")
+                oExport.DeleteAllFileExcel(Application.StartupPath & "\BaoCao\Excels\Data\")
             Catch objEx As Exception
 
             End Try
@@ -155,7 +155,7 @@ Public Class S03F_BK_HoaDonMuaHang
             Me.Cursor = Cursors.Default
             ' Excel objects are released on failure too, so an aborted export leaves no Excel
             ' session open.
-            tmp.CreateTemplate_Destroy(oExcel, wBook, wSheets)
+            oExport.CreateTemplate_Destroy(oExcel, wBook, wSheets)
             MessageBox.Show("Lỗi: " & vbCrLf & ex.Message, "Thong Bao", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -166,17 +166,17 @@ Public Class S03F_BK_HoaDonMuaHang
             If g.Row <= 0 Then Exit Sub
             ' An empty ID1 means there is no invoice to open.
             If g(g.Row, "ID1") & "" = "" Then Exit Sub
-            Dim aa As New S03F_HoaDonMuaHang(g(g.Row, "ID1"), o, Sec, lg, strUser)
+            Dim frm As New S03F_HoaDonMuaHang(g(g.Row, "ID1"), o, Sec, lg, strUser)
 
-            CheckFormIsLoad(aa)
+            CheckFormIsLoad(frm)
         Catch ex As Exception
             MsgBox("Lỗi: " & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "Thong Bao")
         End Try
     End Sub
     Private Sub btnF3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF3.Click
         Try
-            Dim aa As New S03F_HoaDonMuaHang(o, Sec, lg, strUser)
-            CheckFormIsLoad(aa)
+            Dim frm As New S03F_HoaDonMuaHang(o, Sec, lg, strUser)
+            CheckFormIsLoad(frm)
         Catch ex As Exception
             MsgBox("Lỗi: " & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "Thong Bao")
         End Try
@@ -300,14 +300,14 @@ Public Class S03F_BK_HoaDonMuaHang
             Next
             If dtFind.Rows.Count > 0 Then
                 With Me.g
-                    Dim increase As C1.Win.C1FlexGrid.CellStyle = .Styles.Add("st")
-                    increase.BackColor = System.Drawing.Color.Moccasin
-                    increase.ForeColor = System.Drawing.Color.Red
-                    increase.Font = New Font("Arial", 10, FontStyle.Bold)
+                    Dim cs As C1.Win.C1FlexGrid.CellStyle = .Styles.Add("st")
+                    cs.BackColor = System.Drawing.Color.Moccasin
+                    cs.ForeColor = System.Drawing.Color.Red
+                    cs.Font = New Font("Arial", 10, FontStyle.Bold)
                     Dim i As Integer
                     For i = .Cols.Fixed To .Cols.Count - 1
                         ' The last grid row is the totals row appended in DoDLVaoLuoi.
-                        .SetCellStyle(.Rows.Count - 1, i, increase)
+                        .SetCellStyle(.Rows.Count - 1, i, cs)
                     Next
                 End With
             End If
@@ -323,8 +323,8 @@ Public Class S03F_BK_HoaDonMuaHang
         Try
             If g.Row <= 0 Then Exit Sub
             If g(g.Row, "ID1") & "" = "" Then Exit Sub
-            Dim aa As New S03F_HoaDonMuaHang(g(g.Row, "ID1"), o, Sec, lg, strUser)
-            CheckFormIsLoad(aa)
+            Dim frm As New S03F_HoaDonMuaHang(g(g.Row, "ID1"), o, Sec, lg, strUser)
+            CheckFormIsLoad(frm)
 
         Catch ex As Exception
             MsgBox("Lỗi: " & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "Thong Bao")

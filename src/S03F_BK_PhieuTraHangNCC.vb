@@ -81,17 +81,17 @@ Public Class S03F_BK_PhieuTraHangNCC
             If g.Row <= 0 Then Exit Sub
             ' An empty ID1 (the totals row) means there is no return to open.
             If g(g.Row, "ID1") & "" = "" Then Exit Sub
-            Dim aa As New S03F_PhieuTraHangNCC(g(g.Row, "ID1"), o, Sec, lg, strUser)
+            Dim frm As New S03F_PhieuTraHangNCC(g(g.Row, "ID1"), o, Sec, lg, strUser)
 
-            CheckFormIsLoad(aa)
+            CheckFormIsLoad(frm)
         Catch ex As Exception
             MsgBox("Lỗi: " & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "Thong Bao")
         End Try
     End Sub
     Private Sub btnF3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF3.Click
         Try
-            Dim aa As New S03F_PhieuTraHangNCC(o, Sec, lg, strUser)
-            CheckFormIsLoad(aa)
+            Dim frm As New S03F_PhieuTraHangNCC(o, Sec, lg, strUser)
+            CheckFormIsLoad(frm)
         Catch ex As Exception
             MsgBox("Lỗi: " & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "Thong Bao")
         End Try
@@ -204,14 +204,14 @@ Public Class S03F_BK_PhieuTraHangNCC
             Next
             If dtFind.Rows.Count > 0 Then
                 With Me.g
-                    Dim increase As C1.Win.C1FlexGrid.CellStyle = .Styles.Add("st")
-                    increase.BackColor = System.Drawing.Color.Moccasin
-                    increase.ForeColor = System.Drawing.Color.Red
-                    increase.Font = New Font("Arial", 10, FontStyle.Bold)
+                    Dim cs As C1.Win.C1FlexGrid.CellStyle = .Styles.Add("st")
+                    cs.BackColor = System.Drawing.Color.Moccasin
+                    cs.ForeColor = System.Drawing.Color.Red
+                    cs.Font = New Font("Arial", 10, FontStyle.Bold)
                     Dim i As Integer
                     For i = .Cols.Fixed To .Cols.Count - 1
                         ' The last grid row is the totals row appended in DoDLVaoLuoi.
-                        .SetCellStyle(.Rows.Count - 1, i, increase)
+                        .SetCellStyle(.Rows.Count - 1, i, cs)
                     Next
                 End With
             End If
@@ -227,8 +227,8 @@ Public Class S03F_BK_PhieuTraHangNCC
         Try
             If g.Row <= 0 Then Exit Sub
             If g(g.Row, "ID1") & "" = "" Then Exit Sub
-            Dim aa As New S03F_PhieuTraHangNCC(g(g.Row, "ID1"), o, Sec, lg, strUser)
-            CheckFormIsLoad(aa)
+            Dim frm As New S03F_PhieuTraHangNCC(g(g.Row, "ID1"), o, Sec, lg, strUser)
+            CheckFormIsLoad(frm)
 
         Catch ex As Exception
             MsgBox("Lỗi: " & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "Thong Bao")

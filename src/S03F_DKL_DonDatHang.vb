@@ -118,8 +118,8 @@ Public Class S03F_DKL_DonDatHang
     End Sub
 #End Region
 
-#Region "S00F_DKL_BangGia_FormClosing"
-    Private Sub S00F_DKL_BangGia_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+#Region "S03F_DKL_DonDatHang_FormClosing"
+    Private Sub S03F_DKL_DonDatHang_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Cursor = Cursors.WaitCursor
         ' Raised on every close, not only from the two buttons. A failure in Load also closes the
         ' form, and handlers then receive whatever find holds at that moment.

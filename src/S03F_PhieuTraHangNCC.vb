@@ -557,7 +557,7 @@ Public Class S03F_PhieuTraHangNCC
     Private Sub PrintBC()
         Try
             Dim dtinfo2, dtitem2 As DataTable
-            Dim dttemp As New DataTable
+            Dim dtParameter As New DataTable
             Dim ds As New DataSet
             Dim dr As DataRow
 
@@ -582,19 +582,19 @@ Public Class S03F_PhieuTraHangNCC
             dr.Item("TenKH") = cboMaKH.aaValueName
             dr.Item("TenNVLap") = cboMaNVLap.aaValueName
 
-            dttemp.Columns.Add("FormatNum")
-            dttemp.Columns.Add("FormatDate")
+            dtParameter.Columns.Add("FormatNum")
+            dtParameter.Columns.Add("FormatDate")
 
-            dr = dttemp.NewRow
+            dr = dtParameter.NewRow
             dr.Item("FormatNum") = FormatNumReport
             dr.Item("FormatDate") = FormatDate
-            dttemp.Rows.Add(dr)
-            dttemp.TableName = "ThamSo"
+            dtParameter.Rows.Add(dr)
+            dtParameter.TableName = "ThamSo"
 
             ds.Tables.Add(dtCompany)
             ds.Tables.Add(dtinfo2)
             ds.Tables.Add(dtitem2)
-            ds.Tables.Add(dttemp)
+            ds.Tables.Add(dtParameter)
 
             Dim rpt As New POSReport.frmReport(ds, "S03F_PhieuTraHangNCC", o, lg)
             rpt.Show()

@@ -3,11 +3,11 @@ Public Class S03F_Search_DonDatHang
     ''' <summary>
     ''' These keys must match the ones FormatGrid passes to SetFormatGrid.
     ''' </summary>
-    Private Sub S03F_BK_DonDatHang_aaSaveFormatGrids(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.aaSaveFormatGrids
+    Private Sub S03F_Search_DonDatHang_aaSaveFormatGrids(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.aaSaveFormatGrids
         Call sys_Utility.sys_Utility.SaveFormatGrid(Me.g, "S03F_Search_DonDatHang.g")
         Call sys_Utility.sys_Utility.SaveFormatGrid(Me.gChiTiet, "S03F_Search_DonDatHang.gChiTiet")
     End Sub
-    Private Sub S04F_BK_HoaDonBanSi_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub S03F_Search_DonDatHang_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             sec = New sg_Sercurity.sg_Sercurity(strUser, "v")
             sec.aaSet_Control(Me, lg)

@@ -105,7 +105,7 @@ Module S03M_MuaHang
     Public FormatNumReport As String
     Public FormatNumExcel As String
     Public FormatDate As String
-    Public tmp As sys_ExportExcel.sys_ExportExcel
+    Public oExport As sys_ExportExcel.sys_ExportExcel
 
 #End Region
 
