@@ -24,7 +24,7 @@ Public Class S03F_DonDatHangMua
         o = New sys_ConData.sys_ConData
         sec = New sg_Sercurity.sg_Sercurity
         lg = "v"
-        Mode = CStatus_Form.Status_Form.AddNew
+        Mode = CStatus_Form.Status_Form.New_Form
         strMaPhieu = ""
         fCT = New sys_COUNTER.sys_cCounter
         sf = New FormSearch()
@@ -35,7 +35,7 @@ Public Class S03F_DonDatHangMua
         o = objData
         lg = strLang
         strUser = User
-        Mode = CStatus_Form.Status_Form.AddNew
+        Mode = CStatus_Form.Status_Form.New_Form
         strMaPhieu = ""
         fCT = New sys_COUNTER.sys_cCounter
         sf = New FormSearch()
@@ -50,7 +50,7 @@ Public Class S03F_DonDatHangMua
         o = objData
         lg = strLang
         strUser = User
-        Mode = CStatus_Form.Status_Form.ReadOnly
+        Mode = CStatus_Form.Status_Form.ReadOnly_Form
         fCT = New sys_COUNTER.sys_cCounter
         sf = New FormSearch()
     End Sub
@@ -63,9 +63,9 @@ Public Class S03F_DonDatHangMua
         Try
             LoadData(0)
 
-            If Mode = CStatus_Form.Status_Form.AddNew Then
+            If Mode = CStatus_Form.Status_Form.New_Form Then
                 NewMode()
-            ElseIf Mode = CStatus_Form.Status_Form.ReadOnly Then
+            ElseIf Mode = CStatus_Form.Status_Form.ReadOnly_Form Then
                 ReadOnlyMode()
             End If
             sec.aaSet_Control(Me, lg)
@@ -130,7 +130,7 @@ Public Class S03F_DonDatHangMua
             GetDataControl()
             Save()
 
-            ' SaveMode sets Mode to Save, so closing the form afterwards does not ask for
+            ' SaveMode sets Mode to Save_Form, so closing the form afterwards does not ask for
             ' confirmation.
             SaveMode()
             strMaPhieu = txtID1.aaText
@@ -192,12 +192,12 @@ Public Class S03F_DonDatHangMua
         Try
             ' Both procedures take the same @ID1 and language. The header result decides the mode,
             ' and the item result becomes the grid source.
-            o.Add_NewCommand("S03S_GetDataInfo_DonDatHangMua", cmdType.StoreProcedure)
+            o.Add_NewCommand("S03S_GetDataInfo_DonDatHangMua", cmdType.StoredProcedure)
             o.Add_MyParametersCommand("@ID1", SqlDbType.NVarChar, strMaPhieu)
             o.Add_MyParametersCommand("@lang", SqlDbType.NVarChar, lg)
             dtInfo = o.ExecCommand_ReturnTable(o.Get_NewCommand())
 
-            o.Add_NewCommand("S03S_GetDataItem_DonDatHangMua", cmdType.StoreProcedure)
+            o.Add_NewCommand("S03S_GetDataItem_DonDatHangMua", cmdType.StoredProcedure)
             o.Add_MyParametersCommand("@ID1", SqlDbType.NVarChar, strMaPhieu)
             o.Add_MyParametersCommand("@lang", SqlDbType.NVarChar, lg)
             dtItem = o.ExecCommand_ReturnTable(o.Get_NewCommand())
@@ -305,12 +305,12 @@ Public Class S03F_DonDatHangMua
                     ' When sdCT is set, both codes are read from the counter again at save time,
                     ' replacing the ones shown in NewMode. Otherwise ID2 is the code the user
                     ' typed and only ID1 comes from the counter.
-                    If Mode = CStatus_Form.Status_Form.AddNew And sdCT Then
+                    If Mode = CStatus_Form.Status_Form.New_Form And sdCT Then
                         dtInfo.Rows(0)("ID1") = GetMaDonViCS()
                         dtInfo.Rows(0)("ID2") = GetCongTo()
                         txtID1.aaText = dtInfo.Rows(0)("ID1")
                         txtID2.aaText = dtInfo.Rows(0)("ID2")
-                    ElseIf Mode = CStatus_Form.Status_Form.AddNew And Not sdCT Then
+                    ElseIf Mode = CStatus_Form.Status_Form.New_Form And Not sdCT Then
                         dtInfo.Rows(0)("ID1") = GetMaDonViCS()
                         txtID1.aaText = dtInfo.Rows(0)("ID1")
                     End If
@@ -318,17 +318,17 @@ Public Class S03F_DonDatHangMua
                     ' This must run after ID1 is assigned above, so every item row is written with
                     ' the final header ID1.
                     GetDataForSave()
-                    o.Add_NewCommand("select * from S03T_DonDatHangMua_INFO", cmdType.Query)
+                    o.Add_NewCommand("select * from S03T_DonDatHangMua_INFO", cmdType.Text)
                     o.UpdateTable(o.Get_NewCommand, dtInfo)
-                    o.Add_NewCommand("select * from S03T_DonDatHangMua_ITEM", cmdType.Query)
+                    o.Add_NewCommand("select * from S03T_DonDatHangMua_ITEM", cmdType.Text)
                     o.UpdateTable(o.Get_NewCommand, dtItem)
 
                     ' The counters are advanced only after both tables have been written, and
                     ' before the commit.
-                    If Mode = CStatus_Form.Status_Form.AddNew And sdCT Then
+                    If Mode = CStatus_Form.Status_Form.New_Form And sdCT Then
                         TangMaDVCS()
                         TangCongTo()
-                    ElseIf Mode = CStatus_Form.Status_Form.AddNew And Not sdCT Then
+                    ElseIf Mode = CStatus_Form.Status_Form.New_Form And Not sdCT Then
                         TangMaDVCS()
                     End If
                     o.CommitTransaction()
@@ -336,7 +336,7 @@ Public Class S03F_DonDatHangMua
 
                 Catch ex As Exception
                     o.RollBackTransaction()
-                    If Mode = CStatus_Form.Status_Form.AddNew Then
+                    If Mode = CStatus_Form.Status_Form.New_Form Then
                         ' AcceptChanges clears the row states, which also drops item rows marked
                         ' Deleted. SetAdded then marks the remaining rows as new again, so the
                         ' next attempt inserts them instead of treating them as unchanged.
@@ -371,10 +371,10 @@ Public Class S03F_DonDatHangMua
         Try
             o.BeginTransaction()
             ' Both updates share one transaction, so a voided header never keeps active items.
-            o.Add_NewCommand("Update S03T_DonDatHangMua_INFO set Huy = 1 where ID1=@ID1", cmdType.Query)
+            o.Add_NewCommand("Update S03T_DonDatHangMua_INFO set Huy = 1 where ID1=@ID1", cmdType.Text)
             o.Add_MyParametersCommand("@ID1", SqlDbType.NVarChar, txtID1.aaText)
             o.ExecCommand_NoReturn(o.Get_NewCommand)
-            o.Add_NewCommand("Update S03T_DonDatHangMua_ITEM set Huy = 1 where ID1=@ID1", cmdType.Query)
+            o.Add_NewCommand("Update S03T_DonDatHangMua_ITEM set Huy = 1 where ID1=@ID1", cmdType.Text)
             o.Add_MyParametersCommand("@ID1", SqlDbType.NVarChar, txtID1.aaText)
             o.ExecCommand_NoReturn(o.Get_NewCommand)
             o.CommitTransaction()
@@ -421,7 +421,7 @@ Public Class S03F_DonDatHangMua
     End Sub
     Public Function GetDataHangHoa(ByVal KhoHang As String, ByVal lang As String, ByVal Type As Integer) As DataTable
         Try
-            o.Add_NewCommand("S00S_GetDataHangHoa", cmdType.StoreProcedure)
+            o.Add_NewCommand("S00S_GetDataHangHoa", cmdType.StoredProcedure)
             o.Add_MyParametersCommand("@KhoHang", SqlDbType.NVarChar, KhoHang)
             o.Add_MyParametersCommand("@lang", SqlDbType.NVarChar, lang)
             o.Add_MyParametersCommand("@Type", SqlDbType.Int, Type)
@@ -453,7 +453,7 @@ Public Class S03F_DonDatHangMua
             ' instead.
             If dtInfo.Rows.Count = 0 Then
                 drInfo = dtInfo.NewRow
-                Mode = CStatus_Form.Status_Form.AddNew
+                Mode = CStatus_Form.Status_Form.New_Form
                 dtInfo.Rows.Add(drInfo)
                 txtID1.aaText = GetMaDonViCS()
                 txtID2.aaText = GetCongTo()
@@ -472,7 +472,7 @@ Public Class S03F_DonDatHangMua
                 End If
             ElseIf dtInfo.Rows.Count > 0 Then
                 drInfo = dtInfo.Rows(0)
-                Mode = CStatus_Form.Status_Form.Edit
+                Mode = CStatus_Form.Status_Form.Edit_Form
                 SetDataControl()
                 SetEnableControl(True)
                 EnableButton(False, True, True, False, False)
@@ -503,7 +503,7 @@ Public Class S03F_DonDatHangMua
             ' With no header row, the controls and buttons keep their previous state.
             If dtInfo.Rows.Count > 0 Then
                 drInfo = dtInfo.Rows(0)
-                Mode = CStatus_Form.Status_Form.ReadOnly
+                Mode = CStatus_Form.Status_Form.ReadOnly_Form
                 SetDataControl()
                 SetEnableControl(False)
                 EnableButton(True, True, False, True, True)
@@ -517,7 +517,7 @@ Public Class S03F_DonDatHangMua
     End Sub
     Private Sub EditMode()
         Try
-            Mode = CStatus_Form.Status_Form.Edit
+            Mode = CStatus_Form.Status_Form.Edit_Form
             SetEnableControl(True)
             txtID2.Enabled = False
             EnableButton(False, True, True, False, False)
@@ -531,7 +531,7 @@ Public Class S03F_DonDatHangMua
         SetEnableControl(False)
         EnableButton(True, True, False, True, True)
         txtID2.Enabled = False
-        Mode = CStatus_Form.Status_Form.Save
+        Mode = CStatus_Form.Status_Form.Save_Form
     End Sub
 #End Region
 
@@ -655,7 +655,7 @@ Public Class S03F_DonDatHangMua
     Private Sub S03F_DonDatHangMua_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Confirmation is asked only while adding or editing. Read-only and saved states close
         ' without asking.
-        If Mode = CStatus_Form.Status_Form.AddNew Or Mode = CStatus_Form.Status_Form.Edit Then
+        If Mode = CStatus_Form.Status_Form.New_Form Or Mode = CStatus_Form.Status_Form.Edit_Form Then
             If MessageBox.Show(IIf(lg.ToLower = "v", S03M_MuaHang.MsgCloseV, S03M_MuaHang.MsgCloseE), IIf(lg.ToLower = "v", S03M_MuaHang.MsgTitleV, S03M_MuaHang.MsgTitleE), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 e.Cancel = True
             End If

@@ -38,7 +38,7 @@ Public Class S03F_PhieuTraHangNCC
         o = New sys_ConData.sys_ConData
         sec = New sg_Sercurity.sg_Sercurity
         lg = "v"
-        Mode = CStatus_Form.Status_Form.Add_New
+        Mode = CStatus_Form.Status_Form.New_Form
         strMaPhieu = ""
         fCT = New sys_COUNTER.sys_cCounter
         sf = New sys_Utility.FormSearch
@@ -53,7 +53,7 @@ Public Class S03F_PhieuTraHangNCC
         o = objData
         lg = strLang
         strUser = User
-        Mode = CStatus_Form.Status_Form.Add_New
+        Mode = CStatus_Form.Status_Form.New_Form
         strMaPhieu = ""
         fCT = New sys_COUNTER.sys_cCounter
 
@@ -62,7 +62,8 @@ Public Class S03F_PhieuTraHangNCC
     End Sub
 
     ''' <summary>
-    ''' Opening with a voucher key starts in View_Only. The other constructors start a new voucher.
+    ''' Opening with a voucher key starts in ReadOnly_Form. The other constructors start a new
+    ''' voucher.
     ''' </summary>
     Public Sub New(ByVal MaPhieu As String, ByVal objData As sys_ConData.sys_ConData, ByVal objSec As sg_Sercurity.sg_Sercurity, ByVal strLang As String, ByVal User As String)
         ' This call is required by the designer.
@@ -73,7 +74,7 @@ Public Class S03F_PhieuTraHangNCC
         o = objData
         lg = strLang
         strUser = User
-        Mode = CStatus_Form.Status_Form.View_Only
+        Mode = CStatus_Form.Status_Form.ReadOnly_Form
         fCT = New sys_COUNTER.sys_cCounter
 
         sf = New sys_Utility.FormSearch
@@ -88,9 +89,9 @@ Public Class S03F_PhieuTraHangNCC
         Try
             ' Type 0 also sets both dates to today. Any failure while loading closes the form.
             LoadData(0)
-            If Mode = CStatus_Form.Status_Form.Add_New Then
+            If Mode = CStatus_Form.Status_Form.New_Form Then
                 NewMode()
-            ElseIf Mode = CStatus_Form.Status_Form.View_Only Then
+            ElseIf Mode = CStatus_Form.Status_Form.ReadOnly_Form Then
                 ReadOnlyMode()
             End If
             sec.aaSet_Control(Me, lg)
@@ -401,12 +402,12 @@ Public Class S03F_PhieuTraHangNCC
                     ' retry picks up the counter's current value. When sdCT is True the counter
                     ' also supplies the voucher number ID2. When it is False the number the user
                     ' typed is kept and only ID1 is generated.
-                    If Mode = CStatus_Form.Status_Form.Add_New And sdCT = True Then
+                    If Mode = CStatus_Form.Status_Form.New_Form And sdCT = True Then
                         dtInfo.Rows(0).Item("ID1") = GetMaDonViCS()
                         dtInfo.Rows(0).Item("ID2") = GetCongTo()
                         txtID1.aaText = CType(dtInfo.Rows(0).Item("ID1"), String)
                         txtID2.aaText = CType(dtInfo.Rows(0).Item("ID2"), String)
-                    ElseIf Mode = CStatus_Form.Status_Form.Add_New And sdCT = False Then
+                    ElseIf Mode = CStatus_Form.Status_Form.New_Form And sdCT = False Then
                         dtInfo.Rows(0).Item("ID1") = GetMaDonViCS()
                         txtID1.aaText = CType(dtInfo.Rows(0).Item("ID1"), String)
                     End If
@@ -421,10 +422,10 @@ Public Class S03F_PhieuTraHangNCC
 
                     ' Counters are advanced only after both tables have been written, inside the
                     ' same transaction. A rollback therefore leaves the counter unchanged.
-                    If Mode = CStatus_Form.Status_Form.Add_New And sdCT = True Then
+                    If Mode = CStatus_Form.Status_Form.New_Form And sdCT = True Then
                         TangMaDVCS()
                         TangCongTo()
-                    ElseIf Mode = CStatus_Form.Status_Form.Add_New And sdCT = False Then
+                    ElseIf Mode = CStatus_Form.Status_Form.New_Form And sdCT = False Then
                         TangMaDVCS()
                     End If
 
@@ -432,7 +433,7 @@ Public Class S03F_PhieuTraHangNCC
                     Exit For
                 Catch ex As Exception
                     o.RollBackTransaction()
-                    If Mode = CStatus_Form.Status_Form.Add_New Then
+                    If Mode = CStatus_Form.Status_Form.New_Form Then
                         ' After a rollback, accepting and then re-marking the rows as Added makes
                         ' the next attempt insert them again. Without this, UpdateTable would see
                         ' no pending changes. Deleted and detached detail rows are not re-added.
@@ -619,7 +620,7 @@ Public Class S03F_PhieuTraHangNCC
             ' again.
             If dtInfo.Rows.Count = 0 Then
                 drInfo = dtInfo.NewRow
-                Mode = CStatus_Form.Status_Form.Add_New
+                Mode = CStatus_Form.Status_Form.New_Form
                 dtInfo.Rows.Add(drInfo)
                 'Tao phieu moi
                 txtID1.aaText = GetMaDonViCS()
@@ -643,7 +644,7 @@ Public Class S03F_PhieuTraHangNCC
                 ' If the key already has a header row, the form opens it in Edit mode instead of
                 ' creating a new voucher.
                 drInfo = dtInfo.Rows(0)
-                Mode = CStatus_Form.Status_Form.Edit
+                Mode = CStatus_Form.Status_Form.Edit_Form
                 SetDataControl()
                 SetEnableControl(True)
                 EnableButton(False, True, True, False, False)
@@ -675,7 +676,7 @@ Public Class S03F_PhieuTraHangNCC
 
             If dtInfo.Rows.Count > 0 Then
                 drInfo = dtInfo.Rows(0)
-                Mode = CStatus_Form.Status_Form.View_Only
+                Mode = CStatus_Form.Status_Form.ReadOnly_Form
                 SetDataControl()
                 SetEnableControl(False)
                 EnableButton(True, True, False, True, True)
@@ -689,7 +690,7 @@ Public Class S03F_PhieuTraHangNCC
 
     Private Sub EditMode()
         Try
-            Mode = CStatus_Form.Status_Form.Edit
+            Mode = CStatus_Form.Status_Form.Edit_Form
             SetEnableControl(True)
             txtID2.Enabled = False
             EnableButton(False, True, True, False, False)
@@ -704,8 +705,8 @@ Public Class S03F_PhieuTraHangNCC
         SetEnableControl(False)
         EnableButton(True, True, False, True, True)
         txtID2.Enabled = False
-        ' Switching to View_After_Add also means closing the form no longer asks for confirmation.
-        Mode = CStatus_Form.Status_Form.View_After_Add
+        ' Switching to Save_Form also means closing the form no longer asks for confirmation.
+        Mode = CStatus_Form.Status_Form.Save_Form
     End Sub
 
 
@@ -917,8 +918,8 @@ Public Class S03F_PhieuTraHangNCC
 
     Private Sub S03F_PhieuTraHangNCC_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Closing asks for confirmation only while adding or editing. After a save, Mode is
-        ' View_After_Add, so no prompt appears.
-        If Mode = CStatus_Form.Status_Form.Add_New Or Mode = CStatus_Form.Status_Form.Edit Then
+        ' Save_Form, so no prompt appears.
+        If Mode = CStatus_Form.Status_Form.New_Form Or Mode = CStatus_Form.Status_Form.Edit_Form Then
             If MessageBox.Show(IIf(lg.ToLower = "v", MsgCloseV, MsgCloseE), IIf(lg.ToLower = "v", MsgTitleV, MsgTitleE), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 e.Cancel = True
                 Exit Sub

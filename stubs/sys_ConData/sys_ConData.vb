@@ -10,9 +10,7 @@ Namespace sys_ConData
     Public Class sys_ConData
         Public Enum cmdType
             StoredProcedure
-            StoreProcedure
             Text
-            Query
         End Enum
 
         Private ReadOnly strConnect As String
@@ -48,7 +46,7 @@ Namespace sys_ConData
             Dim cmd As MySqlCommand = cmdNew
             cmd.Connection = Connection()
             cmd.Transaction = trans
-            If typeNew = cmdType.StoredProcedure Or typeNew = cmdType.StoreProcedure Then
+            If typeNew = cmdType.StoredProcedure Then
                 cmd.CommandText = CallText(cmd.CommandText, cmd.Parameters)
             End If
             Return cmd
