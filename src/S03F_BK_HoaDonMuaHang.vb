@@ -129,15 +129,15 @@ Public Class S03F_BK_HoaDonMuaHang
             End If
             For r As Integer = 0 To dtExcel.Rows.Count - 1
                 ' Column 0 gets a 1-based line number, and the row's fields start at column 1.
-                oExport.XuatDuLieu(oExcel, wBook, wSheets, (r + 1).ToString, i, 0, -1, -1, False, False, 10, 1, 1, False, 1)
-                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtExcel.Rows(r), i, 1, -1, -1, False, False, 10, 1, 1, False, 1)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, (r + 1).ToString, i, 0, -1, -1, False, False, 10, isTextAlign.Center, isTextAlign.Center, False, 1)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtExcel.Rows(r), i, 1, -1, -1, False, False, 10, isTextAlign.Center, isTextAlign.Center, False, 1)
                 i += 1
             Next
-            oExport.XuatDuLieu(oExcel, wBook, wSheets, "Từ ngày: " & Format(dTuNgay, "dd/MM/yyyy") & " đến ngày: " & Format(dDenNgay, "dd/MM/yyyy"), 4, 0, -1, -1, False, False, 10, 3, 1, False, 1)
+            oExport.XuatDuLieu(oExcel, wBook, wSheets, "Từ ngày: " & Format(dTuNgay, "dd/MM/yyyy") & " đến ngày: " & Format(dDenNgay, "dd/MM/yyyy"), 4, 0, -1, -1, False, False, 10, isTextAlign.Left, isTextAlign.Center, False, 1)
             If dtCompany.Rows.Count > 0 Then
-                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyName"), 0, 0, 0, 1, , , , 1, , True)
-                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyAddress"), 1, 0, 1, 1, , , , 2, , True)
-                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("Tel"), 2, 0, 2, 1, , , , 2, , True)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyName"), 0, 0, 0, 1, , , , isTextAlign.Center, , True)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("CompanyAddress"), 1, 0, 1, 1, , , , isTextAlign.Right, , True)
+                oExport.XuatDuLieu(oExcel, wBook, wSheets, dtCompany.Rows(0)("Tel"), 2, 0, 2, 1, , , , isTextAlign.Right, , True)
 
             End If
             oExport.CreateTemplate_Destroy(oExcel, wBook, wSheets)

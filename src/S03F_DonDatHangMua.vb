@@ -639,7 +639,6 @@ Public Class S03F_DonDatHangMua
         Try
             ' Only single selection is handled. Editing then moves to the column before SoLuong.
             If Not Multi Then
-                Dim dr_New As DataRow = dtItem.NewRow
                 g.Editor.Text = dr("Code")
                 g.Item(g.Row, "TenHang") = dr("Name")
                 g.Item(g.Row, "DVT") = dr("DVT")

@@ -405,11 +405,11 @@ Public Class S03F_PhieuTraHangNCC
                     If Mode = CStatus_Form.Status_Form.New_Form And sdCT = True Then
                         dtInfo.Rows(0).Item("ID1") = GetMaDonViCS()
                         dtInfo.Rows(0).Item("ID2") = GetCongTo()
-                        txtID1.aaText = CType(dtInfo.Rows(0).Item("ID1"), String)
-                        txtID2.aaText = CType(dtInfo.Rows(0).Item("ID2"), String)
+                        txtID1.aaText = dtInfo.Rows(0).Item("ID1")
+                        txtID2.aaText = dtInfo.Rows(0).Item("ID2")
                     ElseIf Mode = CStatus_Form.Status_Form.New_Form And sdCT = False Then
                         dtInfo.Rows(0).Item("ID1") = GetMaDonViCS()
-                        txtID1.aaText = CType(dtInfo.Rows(0).Item("ID1"), String)
+                        txtID1.aaText = dtInfo.Rows(0).Item("ID1")
                     End If
 
                     GetDataForSave()
@@ -561,8 +561,6 @@ Public Class S03F_PhieuTraHangNCC
             Dim dtParameter As New DataTable
             Dim ds As New DataSet
             Dim dr As DataRow
-
-            Dim dtNhanVien As New DataTable
 
             Dim dtCompany As DataTable = GetCompanyInfo(0)
             dtCompany.TableName = "dtCompany"
@@ -897,7 +895,6 @@ Public Class S03F_PhieuTraHangNCC
 #Region "FormSearchGia"
     Private Sub sfGia_aaItemSelected(ByVal dr As DataRow, ByVal Multi As Boolean) Handles sfGia.aaItemSelected
         Try
-            Dim dr2 As DataRow = dtItem.NewRow
             g.Editor.Text = dr.Item("DonGia")
             ' Links the returned line to the purchase invoice and voucher the price came from.
             g.Item(g.Row, "MaHDMua") = dr.Item("MaHoaDon")
