@@ -23,7 +23,7 @@
         Return f
     End Function
 
-    ''' <summary>Job 7: an order is stored with TongTien = TienHang + TienThue - TienCoc, edited with F2 and voided with F5.</summary>
+    ''' <summary>An order is stored with TongTien = TienHang + TienThue - TienCoc, edited with F2 and voided with F5.</summary>
     <Test> Public Sub OrderIsStoredEditedVoided()
         Dim f As S03F_DonDatHangMua = NewOrder()
         Assert.AreEqual("Lưu thành công!", Messages.Last())
@@ -38,7 +38,7 @@
         Assert.AreEqual(New Object() {1, 1}, Sql("select i.Huy, t.Huy from S03T_DonDatHangMua_INFO i join S03T_DonDatHangMua_ITEM t on t.ID1 = i.ID1").Rows(0).ItemArray)
     End Sub
 
-    ''' <summary>Job 7 rule: an amount typed apart from quantity x price stays when the quantity changes.</summary>
+    ''' <summary>An amount typed apart from quantity x price stays when the quantity changes.</summary>
     <Test> Public Sub TypedAmountStays()
         Dim f As New S03F_DonDatHangMua
         f.Show()

@@ -64,7 +64,7 @@
         Return f
     End Function
 
-    ''' <summary>Job 2: a new invoice is numbered, filled from the catalog (Enter in the note field leads to Mã kho, an unknown code brings the cursor back there), totalled and stored.</summary>
+    ''' <summary>A new invoice is numbered, filled from the catalog (Enter in the note field leads to Mã kho, an unknown code brings the cursor back there), totalled and stored.</summary>
     <Test> Public Sub NewInvoiceIsStored()
         Dim f As New S03F_HoaDonMuaHang
         f.Show()
@@ -99,7 +99,7 @@
         f2.Show()
         Assert.AreEqual("HDM00002", f2.txtID2.aaText)
     End Sub
-    ''' <summary>Job 2 rules: a typed amount gives the price back, a new quantity the amount; a tax rate picked by the user recomputes the totals.</summary>
+    ''' <summary>A typed amount gives the price back, a new quantity the amount; a tax rate picked by the user recomputes the totals.</summary>
     <Test> Public Sub AmountRules()
         Dim f As New S03F_HoaDonMuaHang
         f.Show()
@@ -116,7 +116,7 @@
         Assert.AreEqual({750D, 37.5D, 787.5D}, {CDec(f.txtTienHang.aaText), CDec(f.txtTienThue.aaText), CDec(f.txtTongTien.aaText)})
     End Sub
 
-    ''' <summary>Job 3: F4 refuses an invoice without code, supplier, lines or warehouse, or with a bad code, and stores nothing.</summary>
+    ''' <summary>F4 refuses an invoice without code, supplier, lines or warehouse, or with a bad code, and stores nothing.</summary>
     <Test> Public Sub SaveChecks()
         Sql("update sys_Counter set Prefix = null where Name = 'HoaDonMuaHang'")
         Try
@@ -148,14 +148,14 @@
         End Try
     End Sub
 
-    ''' <summary>Job 2: a save whose item table fails leaves both tables and the counters unchanged.</summary>
+    ''' <summary>A save whose item table fails leaves both tables and the counters unchanged.</summary>
     <Test> Public Sub FailedSaveLeavesNothing()
         SaveWithItemInsertFailing(Sub() NewInvoice())
         Assert.AreEqual(0, Sql("select * from S03T_HoaDonMua_INFO").Rows.Count)
         Assert.AreEqual(0, Sql("select MaDVCS + Counter from sys_Counter where Name = 'HoaDonMuaHang'").Rows(0)(0))
     End Sub
 
-    ''' <summary>Job 4: a stored invoice opens read-only from the invoice list with F2, F2 edits, F4 stores the edit, also after a failed try, F5 voids it.</summary>
+    ''' <summary>A stored invoice opens read-only from the invoice list with F2, F2 edits, F4 stores the edit, also after a failed try, F5 voids it.</summary>
     <Test> Public Sub OpenEditVoid()
         NewInvoice()
         CloseAll()
@@ -188,7 +188,7 @@
         Assert.AreEqual(New Object() {1, 1}, Sql("select i.Huy, t.Huy from S03T_HoaDonMua_INFO i join S03T_HoaDonMua_ITEM t on t.ID1 = i.ID1").Rows(0).ItemArray)
     End Sub
 
-    ''' <summary>Job 5: F6 finds a purchase order; its lines and tax rate land in the invoice.</summary>
+    ''' <summary>F6 finds a purchase order; its lines and tax rate land in the invoice.</summary>
     <Test> Public Sub InvoiceFromOrder()
         Dim order As S03F_DonDatHangMua = DonDatHangTests.NewOrder()
         Dim f As New S03F_HoaDonMuaHang
@@ -210,7 +210,7 @@
         Assert.AreEqual(132000D, CDec(f.txtTongTien.aaText))
     End Sub
 
-    ''' <summary>Job 6: F9 on a saved invoice shows the report with company, header, lines and formats.</summary>
+    ''' <summary>F9 on a saved invoice shows the report with company, header, lines and formats.</summary>
     <Test> Public Sub PrintInvoice()
         Press(NewInvoice(), Keys.F9)
         Dim rpt As POSReport.frmReport = OpenForm(Of POSReport.frmReport)()
@@ -221,7 +221,7 @@
         Assert.AreEqual({"HDM00001", "Công ty Hoà Bình"}, {info.Rows(0)("ID2"), info.Rows(0)("TenKH")})
     End Sub
 
-    ''' <summary>Job 13: a layout saved with the F11 button comes back when the screen reopens; a column dragged to its narrowest is hidden, on the voucher (Enter after an item pick then skips ĐVT) and on the list.</summary>
+    ''' <summary>A layout saved with the F11 button comes back when the screen reopens; a column dragged to its narrowest is hidden, on the voucher (Enter after an item pick then skips ĐVT) and on the list.</summary>
     <Test> Public Sub GridLayoutIsSaved()
         Dim f As New S03F_HoaDonMuaHang
         f.Show()
@@ -259,7 +259,7 @@
         End Try
     End Sub
 
-    ''' <summary>Job 14: the refresh link reloads the lookups and keeps the dates; closing an unsaved invoice asks first.</summary>
+    ''' <summary>The refresh link reloads the lookups and keeps the dates; closing an unsaved invoice asks first.</summary>
     <Test> Public Sub RefreshAndClose()
         Dim f As New S03F_HoaDonMuaHang
         f.Show()

@@ -19,7 +19,7 @@
         Return Enumerable.Range(g.Rows.Fixed, g.Rows.Count - g.Rows.Fixed).Select(Function(r) g(r, col)).ToArray()
     End Function
 
-    ''' <summary>Job 9: the invoice list shows the matching invoices up to the whole last day and a totals row; the quick filter, also on [ and *, keeps the totals row; F3, F6; Cancel closes it.</summary>
+    ''' <summary>The invoice list shows the matching invoices up to the whole last day and a totals row; the quick filter, also on [ and *, keeps the totals row; F3, F6; Cancel closes it.</summary>
     <Test> Public Sub InvoiceList()
         HoaDonTests.NewInvoice()
         HoaDonTests.NewInvoice("NCC2")
@@ -53,7 +53,7 @@
         Assert.IsTrue(cancelled.IsDisposed)
     End Sub
 
-    ''' <summary>Job 10: the order list shows the orders with a totals row; the quick filter keeps the totals row; F2 opens one read-only; closing the criteria closes the list.</summary>
+    ''' <summary>The order list shows the orders with a totals row; the quick filter keeps the totals row; F2 opens one read-only; closing the criteria closes the list.</summary>
     <Test> Public Sub OrderList()
         DonDatHangTests.NewOrder()
         CloseAll()
@@ -78,7 +78,7 @@
         Assert.IsTrue(closed.IsDisposed)
     End Sub
 
-    ''' <summary>Job 11: the return list shows the returns with their totals; F2 opens one, and nothing on the totals row.</summary>
+    ''' <summary>The return list shows the returns with their totals; F2 opens one, and nothing on the totals row.</summary>
     <Test> Public Sub ReturnList()
         HoaDonTests.NewInvoice()
         PhieuTraHangTests.NewReturn()
@@ -98,7 +98,7 @@
         Assert.AreEqual("PTH00001", OpenForm(Of S03F_PhieuTraHangNCC)().txtID2.aaText)
     End Sub
 
-    ''' <summary>Job 12: F8 in the invoice list and the order list shows the template's workbook with numbered rows, the range and the company.</summary>
+    ''' <summary>F8 in the invoice list and the order list shows the template's workbook with numbered rows, the range and the company.</summary>
     <Test> Public Sub ExcelExport()
         HoaDonTests.NewInvoice()
         HoaDonTests.NewInvoice("NCC2")

@@ -4,7 +4,7 @@
         ResetData()
     End Sub
 
-    ''' <summary>Job 1: each of S04F_MAIN's six buttons opens its screen.</summary>
+    ''' <summary>Each of S04F_MAIN's six buttons opens its screen.</summary>
     <Test> Public Sub EachButtonOpensItsScreen()
         Dim main As New S04F_MAIN
         main.Show()

@@ -23,7 +23,7 @@
         Return f
     End Function
 
-    ''' <summary>Job 8: F12 on the price fills it from an earlier invoice; the return is stored, edited (a cleared tax rate leaves no tax), voided and printed.</summary>
+    ''' <summary>F12 on the price fills it from an earlier invoice; the return is stored, edited (a cleared tax rate leaves no tax), voided and printed.</summary>
     <Test> Public Sub ReturnWithPriceFromInvoice()
         Dim invoice As String = HoaDonTests.NewInvoice().txtID1.aaText
         Dim f As S03F_PhieuTraHangNCC = NewReturn()
