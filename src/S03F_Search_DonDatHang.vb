@@ -166,12 +166,12 @@ Public Class S03F_Search_DonDatHang
     Private Sub FormatGrid()
         Try
             Call sys_Utility.sys_Utility.SetFormatGrid(g, "S03F_Search_DonDatHang.g", lg)
-            Dim r As Integer
-            For r = 1 To g.Cols.Count - 1
+            Dim i As Integer
+            For i = 1 To g.Cols.Count - 1
                 ' Saved columns narrower than 3 pixels are hidden. The Width >= 0 test keeps
                 ' columns at the default width of -1 visible.
-                If g.Cols(r).Width >= 0 And g.Cols(r).Width < 3 Then
-                    g.Cols(r).Visible = False
+                If g.Cols(i).Width >= 0 And g.Cols(i).Width < 3 Then
+                    g.Cols(i).Visible = False
                 End If
             Next
 
@@ -181,9 +181,9 @@ Public Class S03F_Search_DonDatHang
                 Call sys_Utility.sys_Utility.SetFormatGrid(gChiTiet, "S03F_Search_DonDatHang.gChiTiet", lg)
                 ' The detail grid starts at Cols.Fixed and hides columns up to 5 pixels wide,
                 ' unlike the main grid.
-                For r = gChiTiet.Cols.Fixed To gChiTiet.Cols.Count - 1
-                    If gChiTiet.Cols(r).Width >= 0 And gChiTiet.Cols(r).Width <= 5 Then
-                        gChiTiet.Cols(r).Visible = False
+                For i = gChiTiet.Cols.Fixed To gChiTiet.Cols.Count - 1
+                    If gChiTiet.Cols(i).Width >= 0 And gChiTiet.Cols(i).Width <= 5 Then
+                        gChiTiet.Cols(i).Visible = False
                     End If
                 Next
             End If
