@@ -1,11 +1,5 @@
 <TestFixture> Public Class DonDatHangTests
-    <SetUp> Public Sub SetUp()
-        ResetData()
-    End Sub
-
-    <TearDown> Public Sub TearDown()
-        CloseAll()
-    End Sub
+    Inherits FormTests
 
     ''' <summary>A saved order DDH00001 from NCC2: 3 x 40,000 of HH2 at 10% tax, deposit 12,000.</summary>
     Public Shared Function NewOrder() As S03F_DonDatHangMua

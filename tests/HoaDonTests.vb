@@ -1,11 +1,5 @@
 <TestFixture> Public Class HoaDonTests
-    <SetUp> Public Sub SetUp()
-        ResetData()
-    End Sub
-
-    <TearDown> Public Sub TearDown()
-        CloseAll()
-    End Sub
+    Inherits FormTests
 
     ''' <summary>A key pressed in the grid's cell editor.</summary>
     Public Shared Sub Key(ByVal g As sg_Controls.sg_Grid, ByVal k As Keys)

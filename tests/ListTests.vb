@@ -1,11 +1,5 @@
 <TestFixture> Public Class ListTests
-    <SetUp> Public Sub SetUp()
-        ResetData()
-    End Sub
-
-    <TearDown> Public Sub TearDown()
-        CloseAll()
-    End Sub
+    Inherits FormTests
 
     Private Shared Sub Criteria(Of T As Form)(ByVal fill As Action(Of T))
         OnDialog(Sub(d)

@@ -1,11 +1,5 @@
 <TestFixture> Public Class PhieuTraHangTests
-    <SetUp> Public Sub SetUp()
-        ResetData()
-    End Sub
-
-    <TearDown> Public Sub TearDown()
-        CloseAll()
-    End Sub
+    Inherits FormTests
 
     ''' <summary>A saved return PTH00001 to NCC1 of 2 x HH1 at the price of the earlier invoice, picked with F12.</summary>
     Public Shared Function NewReturn() As S03F_PhieuTraHangNCC

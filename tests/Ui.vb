@@ -81,3 +81,14 @@ Public Module Ui
         Answer = DialogResult.Yes
     End Sub
 End Module
+
+''' <summary>A fixture whose tests each start on fresh data and end with every window closed.</summary>
+Public MustInherit Class FormTests
+    <SetUp> Public Sub SetUp()
+        ResetData()
+    End Sub
+
+    <TearDown> Public Sub TearDown()
+        CloseAll()
+    End Sub
+End Class
