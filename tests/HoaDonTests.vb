@@ -149,7 +149,7 @@
         Assert.AreEqual(0, Sql("select MaDVCS + Counter from sys_Counter where Name = 'HoaDonMuaHang'").Rows(0)(0))
     End Sub
 
-    ''' <summary>A stored invoice opens read-only from the invoice list with F2, F2 edits, F4 stores the edit, also after a failed try, F5 voids it.</summary>
+    ''' <summary>A stored invoice opens read-only from the invoice list with F2, F2 edits, Delete removes the line whose header was clicked, F4 stores the edit, also after a failed try, F5 voids it.</summary>
     <Test> Public Sub OpenEditVoid()
         NewInvoice()
         CloseAll()
@@ -170,9 +170,13 @@
         Assert.AreEqual(New Object() {"đã sửa", 120000D, 132000D}, Sql("select GhiChu, TienHang, TongTien from S03T_HoaDonMua_INFO").Rows(0).ItemArray)
         Assert.AreEqual(6D, Sql("select SoLuong from S03T_HoaDonMua_ITEM").Rows(0)(0))
         Press(f, Keys.F2)
-        f.g.Row = 1
-        Fire(f.g.Controls.OfType(Of DataGridView)().First(), "OnKeyDown", New KeyEventArgs(Keys.Delete))
         Pick(f.g, f.g.Rows.Count - 1, "MaHang", "HH2")
+        Dim dgv As DataGridView = f.g.Controls.OfType(Of DataGridView)().First()
+        Dim at As Drawing.Rectangle = dgv.GetCellDisplayRectangle(-1, 0, False)
+        Dim click As New MouseEventArgs(MouseButtons.Left, 1, at.X + 5, at.Y + 5, 0)
+        Fire(dgv, "OnMouseDown", click)
+        Fire(dgv, "OnMouseUp", click)
+        Fire(dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
         SaveWithItemInsertFailing(Sub() Press(f, Keys.F4))
         Press(f, Keys.F4)
         Assert.AreEqual("HH2", Sql("select group_concat(MaHang) from S03T_HoaDonMua_ITEM").Rows(0)(0))

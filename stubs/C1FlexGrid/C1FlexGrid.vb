@@ -428,6 +428,12 @@ Namespace C1.Win.C1FlexGrid
             End If
         End Sub
 
+        ' A click on a row header makes that row current, as a click on one of its cells does.
+        Private Sub dgv_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles dgv.MouseDown
+            Dim hit As DataGridView.HitTestInfo = dgv.HitTest(e.X, e.Y)
+            If hit.Type = DataGridViewHitTestType.RowHeader Then SelectCell(hit.RowIndex + 1, CurrentCol())
+        End Sub
+
         Private Sub dgv_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles dgv.KeyPress
             If mAllowEditing AndAlso Not Char.IsControl(e.KeyChar) AndAlso dgv.CurrentCell IsNot Nothing Then
                 e.Handled = True
